@@ -1,0 +1,4 @@
+Partial Class FtpPOSReportDownload
+    Inherits System.Windows.Forms.Form
+
+End Class

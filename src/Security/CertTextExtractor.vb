@@ -1,0 +1,41 @@
+Namespace Security
+Friend NotInheritable Class CertTextExtractor
+	Private Sub New()
+	End Sub
+
+	Public Shared Sub Extract(ByVal name As String, ByRef commonName As String, ByRef countryCode As String, ByRef state As String, ByRef city As String, ByRef organization As String, ByRef unit As String, ByRef email As String)
+		' Every output starts empty, so a part missing from the subject comes back as an empty
+		' string.
+		email = String.Empty
+		unit = email
+		organization = unit
+		city = organization
+		state = city
+		countryCode = state
+		commonName = countryCode
+		Dim items() As String = name.Split(New Char() {","c})
+		For Each item As String In items
+			Dim pair() As String = item.TrimStart(New Char() {" "c}).Split(New Char() {"="c})
+
+			' Keys match case-sensitively; unknown keys are skipped, and a repeated key keeps its
+			' last value.
+			Select Case pair(0)
+				Case "CN"
+					commonName = pair(1)
+				Case "C"
+					countryCode = pair(1)
+				Case "S"
+					state = pair(1)
+				Case "L"
+					city = pair(1)
+				Case "O"
+					organization = pair(1)
+				Case "OU"
+					unit = pair(1)
+				Case "E"
+					email = pair(1)
+			End Select
+		Next item
+	End Sub
+End Class
+End Namespace
