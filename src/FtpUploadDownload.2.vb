@@ -144,7 +144,7 @@ Partial Public Class FtpUploadDownload
         Call DoVersionUpgrade()
     End Sub
 
-    Private Sub btnHotFix_Click(sender As Object, e As EventArgs)
+    Private Sub btnHotFix_Click(sender As Object, e As EventArgs) Handles btnHotFix.Click
         Call DoVersionHotfix()
     End Sub
 

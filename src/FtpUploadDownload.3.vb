@@ -34,7 +34,7 @@ Partial Public Class FtpUploadDownload
                 End Using
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Failed to Extract Downloaded File", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                ShowError(ex)
+                Util.ShowError(ex)
                 GoTo FinishProcess
             End Try
 
@@ -115,7 +115,7 @@ Partial Public Class FtpUploadDownload
                 End Using
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Failed to Backup File.", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                ShowError(ex)
+                Util.ShowError(ex)
                 GoTo FinishProcess
             End Try
 
@@ -129,7 +129,7 @@ Partial Public Class FtpUploadDownload
                 End If
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Failed to open SmartTransfer.exe", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                ShowError(ex)
+                Util.ShowError(ex)
                 GoTo FinishProcess
             End Try
 
@@ -230,7 +230,7 @@ Partial Public Class FtpUploadDownload
 
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Failed to close and replace the target exe.", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                ShowError(ex)
+                Util.ShowError(ex)
                 GoTo FinishProcess
             End Try
 
@@ -246,12 +246,12 @@ Partial Public Class FtpUploadDownload
                             Process.Start(SmartClientEmbeddedDB.Instance.ProgramToUpdatePath)
                         End If
                     Catch ex As Exception
-                        ShowError(ex)
+                        Util.ShowError(ex)
                     End Try
                 End Using
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Failed to reopen the target exe.", MessageBoxButtons.OK, MessageBoxIcon.Error)
-                ShowError(ex)
+                Util.ShowError(ex)
                 GoTo FinishProcess
             End Try
 
@@ -275,7 +275,7 @@ Partial Public Class FtpUploadDownload
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Failed to apply new updates.", MessageBoxButtons.OK, MessageBoxIcon.Error)
-            ShowError(ex)
+            Util.ShowError(ex)
         End Try
 
 FinishProcess:

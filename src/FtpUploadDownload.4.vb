@@ -145,7 +145,7 @@ Partial Public Class FtpUploadDownload
                 Me._connected = True
 
             Catch ex As Exception
-                FtpSamples.App_Code.Util.ShowError(ex)
+                Util.ShowError(ex)
                 GoTo DisconnectClient
             End Try
 
@@ -153,7 +153,7 @@ Partial Public Class FtpUploadDownload
                 UpdateDownloadingStatus("Logging in...")
                 client.Authenticate(Me._loginSettings.UserName, Me._loginSettings.Password)
             Catch ex As Exception
-                FtpSamples.App_Code.Util.ShowError(ex)
+                Util.ShowError(ex)
                 GoTo DisconnectClient
             End Try
         End If

@@ -13,18 +13,6 @@ Partial Public Class FtpUploadDownload
 	Inherits System.Windows.Forms.Form
 
 
-	Public Enum convTo As Integer
-		B
-		KB
-		MB
-		GB
-		TB
-		PB
-		EB
-		ZI
-		YI
-	End Enum
-
     Private Sub Step00_DownloadProductChangeLog()
         '[01] Check Connection Status
         If Not client.IsConnected Then

@@ -7,6 +7,18 @@ Imports UltimateFileSystem
 Partial Public Class FtpUploadDownload
     Inherits System.Windows.Forms.Form
 
+	Public Enum convTo As Integer
+		B
+		KB
+		MB
+		GB
+		TB
+		PB
+		EB
+		ZI
+		YI
+	End Enum
+
     Public Sub RetrieveAvailableUpdates()
         ' Clearing and accepting leaves the table empty with no pending changes before rows are
         ' added.
