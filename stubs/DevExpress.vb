@@ -535,7 +535,7 @@ Namespace DevExpress.XtraTab
         Public Property ShowHeaderFocus As DevExpress.Utils.DefaultBoolean
         Public Property ShowTabHeader As DevExpress.Utils.DefaultBoolean
         Public Shadows Property ShowToolTips As DevExpress.Utils.DefaultBoolean
-        Public ReadOnly Property Appearance As New DevExpress.Utils.AppearanceObject
+        Public Shadows ReadOnly Property Appearance As New DevExpress.Utils.AppearanceObject
         Public ReadOnly Property AppearancePage As New PageAppearance
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
         Public Property SelectedTabPage As XtraTabPage
