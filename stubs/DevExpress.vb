@@ -543,7 +543,8 @@ Namespace DevExpress.XtraTab
                 Return TryCast(SelectedTab, XtraTabPage)
             End Get
             Set(value As XtraTabPage)
-                SelectedTab = value
+                ' A page that is not shown (PageVisible False) is not selected.
+                If TabPages.Contains(value) Then SelectedTab = value
             End Set
         End Property
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
