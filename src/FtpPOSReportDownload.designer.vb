@@ -1123,8 +1123,8 @@ Partial Class FtpPOSReportDownload
         '
         'bsOnlineReportFormat
         '
-        Me.bsOnlineReportFormat.DataMember = FTableOnlineReportFormat
         Me.bsOnlineReportFormat.DataSource = Me.dsMaster
+        Me.bsOnlineReportFormat.DataMember = FTableOnlineReportFormat
         '
         'dsMaster
         '
@@ -1375,8 +1375,8 @@ Partial Class FtpPOSReportDownload
         '
         'bsLocalReportFormat
         '
-        Me.bsLocalReportFormat.DataMember = FTableLocalReportFormat
         Me.bsLocalReportFormat.DataSource = Me.dsMaster
+        Me.bsLocalReportFormat.DataMember = FTableLocalReportFormat
         '
         'gcReportDeployPath
         '

@@ -164,7 +164,7 @@ Partial Public Class FtpPOSReportDownload
             sqlConnectionString = String.Format("Data Source={0};Initial Catalog={1};Persist Security Info=True;User ID={2};Password={3}", _
                                                 Me.DatabaseInstanceName, Me.DatabaseName, Me.UserName, Me.Password)
         End If
-        sqlConnectionString = sqlConnectionString & ";Asynchronous Processing = True"
+        ' ";Asynchronous Processing = True" dropped: Mono's SqlConnection refuses it and .NET Framework 4.5+ ignores it.
         Return sqlConnectionString
     End Function
 
@@ -237,8 +237,8 @@ Partial Public Class FtpPOSReportDownload
     End Sub
 
     Private Sub FtpPOSReportDownload_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        btnTestPOSConnection.PerformClick()
         DoInitializeFtpLoginInfo()
+        btnTestPOSConnection.PerformClick()
         DoRetrieveLocalReportFormat()
     End Sub
 
