@@ -215,7 +215,15 @@ Namespace DevExpress.XtraEditors
         Public Property EditValueChangedFiringMode As Controls.EditValueChangedFiringMode
         Public Property ExportMode As Repository.ExportMode
         Public Property TextEditStyle As Controls.TextEditStyles
+        ''' <summary>A text box owner hides its text behind this character (a password field).</summary>
         Public Property PasswordChar As Char
+            Get
+                Return If(TypeOf Owner Is TextBox, DirectCast(Owner, TextBox).PasswordChar, Nothing)
+            End Get
+            Set(value As Char)
+                If TypeOf Owner Is TextBox Then DirectCast(Owner, TextBox).PasswordChar = value
+            End Set
+        End Property
         Public Property [ReadOnly] As Boolean
         Public Property ShowTitle As Boolean
         Public ReadOnly Property Appearance As New DevExpress.Utils.AppearanceObject
@@ -434,9 +442,17 @@ Namespace DevExpress.XtraEditors
             MyBase.OnTextChanged(e)
             RaiseEvent EditValueChanged(Me, EventArgs.Empty)
         End Sub
+        Private FReopening As Boolean
         Protected Overrides Sub OnDropDown(e As EventArgs)
-            RaiseEvent ButtonClick(Me, New Controls.ButtonPressedEventArgs(If(Properties.Buttons.Count > 0, Properties.Buttons(0), Nothing)))
+            Dim before As Integer = Items.Count
+            If Not FReopening Then RaiseEvent ButtonClick(Me, New Controls.ButtonPressedEventArgs(If(Properties.Buttons.Count > 0, Properties.Buttons(0), Nothing)))
+            FReopening = False
             MyBase.OnDropDown(e)
+            ' Mono opens the list before this runs: a list that ButtonClick has just filled is opened again.
+            If before = 0 AndAlso Items.Count > 0 Then
+                FReopening = True
+                BeginInvoke(New MethodInvoker(Sub() DroppedDown = True))
+            End If
         End Sub
     End Class
 
