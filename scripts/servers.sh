@@ -47,3 +47,43 @@ sample_tree() {
     done
     cp -r "$d/primary" "$d/secondary"
 }
+
+# The SQL Server stand-in (stubs/SqlServerStandIn) for the report dialog (Ctrl+Alt+R): instance SMART,
+# so the code's ".\Smart" finds it through UDP 127.0.0.1:1434, and the one SQL login it accepts.
+SQL_PORT=14330 SQL_USER=sa SQL_PASSWORD=TouchPOS2025
+SQL_STANDIN=$(cd "$(dirname "${BASH_SOURCE[0]}")/.." && pwd)/stubs/SqlServerStandIn/bin/Debug/net48/SqlServerStandIn.exe
+
+# start_sql DATADIR: starts the stand-in in the background over DATADIR/<database>.db, prints its PID.
+start_sql() {
+    mono "$SQL_STANDIN" --dir "$1" --port $SQL_PORT --instance SMART --user $SQL_USER --password $SQL_PASSWORD >/dev/null 2>&1 &
+    echo $!
+}
+
+# sample_pos_db DIR: the TouchPOS database (DIR/TouchPOS.db, SQLite as the stand-in keeps it): SysParam
+# says 2025.1 Build 0003; ReportFormat and ReportDeployLog show what a deployed report script changed.
+sample_pos_db() {
+    mkdir -p "$1" && rm -f "$1/TouchPOS.db"
+    sqlite3 "$1/TouchPOS.db" ".parameter set @version '2025.1 Build 0003'" ".parameter set @compatible '2025.1 Build 0001'" \
+        ".parameter set @sales DailySales" ".parameter set @receipt Receipt" ".parameter set @format Standard" \
+        "CREATE TABLE SysParam (ParamValue NVARCHAR(50), ClientSocketCompatibleVersion NVARCHAR(50));
+INSERT INTO SysParam VALUES (@version, @compatible);
+CREATE TABLE ReportFormat (ReportName NVARCHAR(50), FormatName NVARCHAR(50));
+INSERT INTO ReportFormat VALUES (@sales, @format), (@receipt, @format);
+CREATE TABLE ReportDeployLog (ReportName NVARCHAR(50), FormatName NVARCHAR(50), DeployedOn DATETIME);"
+}
+
+# sample_reports DIR: report formats for TouchPOS 2025.1 under DIR/POSReportFormat (the report server's
+# tree). DailySales/Classic deploys; DailySales/Detailed needs Build 0009 (refused); Receipt/Compact's
+# script fails on its second batch (a table the database lacks).
+sample_reports() {
+    local base=$1/POSReportFormat/TouchPOS/2025.1 entry report format build bad dir
+    for entry in "DailySales:Classic:0003:" "DailySales:Detailed:0009:" "Receipt:Compact:0002:ReceiptLayout"; do
+        IFS=: read -r report format build bad <<< "$entry"
+        dir=$base/$report/$format && mkdir -p "$dir"
+        echo "<StiSerializer application=\"StiReport\"><ReportName>$report ($format)</ReportName></StiSerializer>" > "$dir/$report.MRT"
+        echo "{\\rtf1\\ansi {\\b $report - $format}\\par Sample report format for TouchPOS 2025.1 Build $build.\\par}" > "$dir/$report.RTF"
+        printf '2025.1 Build %s\n' "$build" > "$dir/$report.CONTROL"
+        printf "UPDATE ReportFormat SET FormatName = '%s' WHERE ReportName = '%s';\nGO\nINSERT INTO %s (ReportName, FormatName, DeployedOn) VALUES ('%s', '%s', GETDATE());\nGO\n" \
+            "$format" "$report" "${bad:-ReportDeployLog}" "$report" "$format" > "$dir/$report.SQL"
+    done
+}
