@@ -124,7 +124,6 @@ Partial Public Class FtpUploadDownload
         Dim bytesText As String
         Dim errorText As String = "File Size Error. Please Retry."
         Dim result As String = String.Empty
-        Dim trimChars As Char() = {"0"c, "."c}
 
         ' Negative sizes also take this branch, because they are below one KB.
         If fileSize < oneKB Then
@@ -132,9 +131,9 @@ Partial Public Class FtpUploadDownload
             If size = -1 Then
                 result = errorText
             Else
-                ' "Standard" formats with the current culture's separators and two decimals.
-                ' Trimming zeros and dots turns "1,536.00" into "1,536".
-                bytesText = Format(fileSize, "Standard").TrimEnd(trimChars)
+                ' "N0" formats with the current culture's group separator and no decimals, so
+                ' 1536 gives "1,536" and 42397080 gives "42,397,080".
+                bytesText = Format(fileSize, "N0")
                 result = String.Format("{0} bytes ({1} bytes)", Math.Round(size), bytesText)
             End If
         ElseIf fileSize >= oneKB And fileSize < oneMB Then
@@ -142,7 +141,7 @@ Partial Public Class FtpUploadDownload
             If size = -1 Then
                 result = errorText
             Else
-                bytesText = Format(fileSize, "Standard").TrimEnd(trimChars)
+                bytesText = Format(fileSize, "N0")
                 result = String.Format("{0} KB ({1} bytes)", Math.Round(size), bytesText)
             End If
         ElseIf fileSize >= oneMB And fileSize < oneGB Then
@@ -150,7 +149,7 @@ Partial Public Class FtpUploadDownload
             If size = -1 Then
                 result = errorText
             Else
-                bytesText = Format(fileSize, "Standard").TrimEnd(trimChars)
+                bytesText = Format(fileSize, "N0")
                 ' MB and larger units are rounded to one decimal, while bytes and KB are rounded
                 ' to whole numbers.
                 result = String.Format("{0} MB ({1} bytes)", Math.Round(size, 1), bytesText)
@@ -160,7 +159,7 @@ Partial Public Class FtpUploadDownload
             If size = -1 Then
                 result = errorText
             Else
-                bytesText = Format(fileSize, "Standard").TrimEnd(trimChars)
+                bytesText = Format(fileSize, "N0")
                 result = String.Format("{0} GB ({1} bytes)", Math.Round(size, 1), bytesText)
             End If
         ElseIf fileSize >= oneTB And fileSize < onePB Then
@@ -168,7 +167,7 @@ Partial Public Class FtpUploadDownload
             If size = -1 Then
                 result = errorText
             Else
-                bytesText = Format(fileSize, "Standard").TrimEnd(trimChars)
+                bytesText = Format(fileSize, "N0")
                 result = String.Format("{0} TB ({1} bytes)", Math.Round(size, 1), bytesText)
             End If
         Else
