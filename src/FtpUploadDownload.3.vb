@@ -286,12 +286,12 @@ FinishProcess:
     End Sub
 
     Private Function GetRelativePath(basePath As String, fullPath As String) As String
-        Dim baseUri As New Uri(basePath.TrimEnd("\"c) & "\")
-        Dim fullUri As New Uri(fullPath)
-        Dim relativeUri As Uri = baseUri.MakeRelativeUri(fullUri)
+        ' fullPath comes from Directory.GetFiles/GetDirectories(basePath), so it starts with basePath; a
+        ' Uri would refuse a path without a drive letter ("\srv\erp\...") under Mono.
+        Dim relativePath As String = fullPath.Substring(basePath.TrimEnd("\"c).Length + 1)
 
         ' Replace any forward slashes with backslashes to ensure consistency
-        Return relativeUri.ToString().Replace("/", Path.DirectorySeparatorChar.ToString())
+        Return relativePath.Replace("/", Path.DirectorySeparatorChar.ToString())
     End Function
 
     Private Sub BackupFilesRecursively(sourceDirectoryPath As String, targetDirectoryPath As String, zipBackupFiles As Zip)
