@@ -266,6 +266,7 @@ Partial Public Class FtpUploadDownload
                 btnAbort.Enabled = False
                 btnUpgrade.Enabled = False
                 Application.Exit()
+                Return ' Exit has disposed the window: FinishProcess below would touch its Handle.
             Else
                 btnUpdate.Enabled = False
                 btnAbort.Enabled = False
