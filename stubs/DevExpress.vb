@@ -233,6 +233,10 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
         Public ReadOnly Property Mask As New Mask.MaskProperties
         Public ReadOnly Property Buttons As New Controls.EditorButtonCollection
+        ''' <summary>What ButtonClick carries: the editor's first button.</summary>
+        Friend Function ButtonPressed() As Controls.ButtonPressedEventArgs
+            Return New Controls.ButtonPressedEventArgs(If(Buttons.Count > 0, Buttons(0), Nothing))
+        End Function
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
@@ -412,7 +416,7 @@ Namespace DevExpress.XtraEditors
         Public Event ButtonClick As Controls.ButtonPressedEventHandler
         Public Sub New()
             Dim button As New Button With {.Text = "...", .Dock = DockStyle.Right, .Width = 24, .Cursor = Cursors.Default}
-            AddHandler button.Click, Sub() RaiseEvent ButtonClick(Me, New Controls.ButtonPressedEventArgs(If(Properties.Buttons.Count > 0, Properties.Buttons(0), Nothing)))
+            AddHandler button.Click, Sub() RaiseEvent ButtonClick(Me, Properties.ButtonPressed())
             Controls.Add(button)
         End Sub
     End Class
@@ -445,7 +449,7 @@ Namespace DevExpress.XtraEditors
         Private FReopening As Boolean
         Protected Overrides Sub OnDropDown(e As EventArgs)
             Dim before As Integer = Items.Count
-            If Not FReopening Then RaiseEvent ButtonClick(Me, New Controls.ButtonPressedEventArgs(If(Properties.Buttons.Count > 0, Properties.Buttons(0), Nothing)))
+            If Not FReopening Then RaiseEvent ButtonClick(Me, Properties.ButtonPressed())
             FReopening = False
             MyBase.OnDropDown(e)
             ' Mono opens the list before this runs: a list that ButtonClick has just filled is opened again.
