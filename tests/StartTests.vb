@@ -36,14 +36,12 @@ Public Class StartTests
 
     <Fact>
     Public Sub WindowShowsTheProductFromTheCommandString()
-        SmartClientEmbeddedDB.Instance.ExternalProgramInputParam = SmartPOS.Replace("ProgramName=SmartPOS", "ProgramName=SmartBizSQLSocket")
-        Using boxes As New MessageBoxes(), window As New UpdaterWindow()
-            window.Show()
-            Assert.True(MessageBoxes.WaitFor(Function() window.Control(Of ToolStripStatusLabel)("lblConnectionStatus").Text.StartsWith("Server")))
+        Using boxes As New MessageBoxes(), window = UpdaterWindow.Opened("ProgramName=SmartBizSQLSocket", "ProgramHotfix=0003",
+                "ProgramPath=\srv\pos\SmartPOS.exe", "SystemCurrentVersion=2025.2", "SystemCurrentBuild=0004", "SystemCurrentHotfix=0005")
             Assert.Equal("SmartUpdater 2025.1 Build 0001 (Hotfix 0000)", window.Text)
             Assert.Equal("1. Product Information (Smart Socket 2025.1 Build 0002 Hotfix 0003)", window.Control(Of Control)("gc01CheckAvailableUpdate").Text)
             Assert.Equal("SmartBizSQLSocket", window.Control(Of TextBox)("txtProgramName").Text)
-            Assert.Equal("0002".TrimStart("0"c), window.Control(Of TextBox)("txtProgramBuild").Text)
+            Assert.Equal("2", window.Control(Of TextBox)("txtProgramBuild").Text)
             Assert.Equal("\srv\pos\SmartPOS.exe", window.Control(Of TextBox)("txtProgramToUpdatePath").Text)
             Assert.Equal("2025.2", window.Control(Of TextBox)("txtDBVersion").Text)
             Assert.Equal("Server Temporary Unavailable. Please Try Again Later.", window.Control(Of ToolStripStatusLabel)("lblConnectionStatus").Text)
@@ -54,10 +52,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub CtrlAltQShowsThenHidesTheProgramParameterTab()
-        SmartClientEmbeddedDB.Instance.ExternalProgramInputParam = SmartPOS
-        Using boxes As New MessageBoxes(), window As New UpdaterWindow()
-            window.Show()
-            MessageBoxes.WaitFor(Function() window.Control(Of ToolStripStatusLabel)("lblConnectionStatus").Text.StartsWith("Server"))
+        Using boxes As New MessageBoxes(), window = UpdaterWindow.Opened()
             Dim tabs = window.Control(Of TabControl)("tcUpdate")
             Dim page = window.Control(Of TabPage)("tpProgramParameter")
             Assert.DoesNotContain(page, tabs.TabPages.Cast(Of TabPage))
@@ -73,10 +68,7 @@ Public Class StartTests
     Public Sub ClosingSavesTheFtpLoginSettings()
         Util.SaveProperty("FtpServer", "elsewhere.example")
         Util.SaveProperty("UserName", "nobody")
-        SmartClientEmbeddedDB.Instance.ExternalProgramInputParam = SmartPOS
-        Using boxes As New MessageBoxes(), window As New UpdaterWindow()
-            window.Show()
-            MessageBoxes.WaitFor(Function() window.Control(Of ToolStripStatusLabel)("lblConnectionStatus").Text.StartsWith("Server"))
+        Using boxes As New MessageBoxes(), window = UpdaterWindow.Opened()
             window.Close()
         End Using
         Dim saved As LoginInfo = LoginInfo.LoadConfig()
