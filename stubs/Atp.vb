@@ -166,8 +166,9 @@ Namespace Atp.Net
             End If
         End Sub
 
+        ''' <summary>Lists with LIST, so the entries come in the order the server gives for it.</summary>
         Public Function ListDirectory(path As String) As FtpFileInfo()
-            Return Client().GetListing(ServerPath(path)).Select(Function(item) New FtpFileInfo(item)).ToArray()
+            Return Client().GetListing(ServerPath(path), FtpListOption.ForceList).Select(Function(item) New FtpFileInfo(item)).ToArray()
         End Function
 
         Public Function GetFileLength(path As String) As Long

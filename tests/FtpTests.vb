@@ -78,6 +78,17 @@ Public Class FtpTests
         End Using
     End Sub
 
+    ''' <summary>The newest build is offered whatever order the server made its folders in.</summary>
+    <Fact>
+    Public Sub TheNewestBuildIsOfferedWhateverTheFoldersOrder()
+        Sample.Folders(Sample.Primary, {"0004", "0002", "0006", "0003", "0005"}.Select(Function(b) "SmartPOS/SmartPOS-2025.1/Build " & b).
+                       Concat({"VersionHotfix/SmartPOS", "VersionUpgrade/SmartPOS"}).ToArray())
+        Sample.StartPrimary()
+        Using boxes As New MessageBoxes(), window = UpdaterWindow.Opened("ProgramBuild=0001")
+            Assert.Equal("Update found for 2025.1 Build 0006", window.Found()(0))
+        End Using
+    End Sub
+
     ''' <summary>
     ''' DynaMod alone takes the system's version and hotfix as the latest, not the newest the server holds.
     ''' </summary>
