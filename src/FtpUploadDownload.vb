@@ -261,9 +261,10 @@ Partial Public Class FtpUploadDownload
     End Function
 
     Public Function FolderFromFileName(FileFullPath As String) As String
-        ' The trailing backslash is kept. "C:\App\prog.exe" gives "C:\App\". A path without a
-        ' backslash gives an empty string, because -1 + 1 is 0.
-        Dim index As Integer = FileFullPath.LastIndexOfAny("\".ToCharArray())
+        ' The trailing separator is kept. "C:\App\prog.exe" gives "C:\App\". "/" separates too, as in the
+        ' paths Mono's Directory.GetFiles gives below the folder named. A path without a separator gives
+        ' an empty string, because -1 + 1 is 0.
+        Dim index As Integer = FileFullPath.LastIndexOfAny("\/".ToCharArray())
         index = index + 1
         Return FileFullPath.Substring(0, index)
     End Function

@@ -162,6 +162,27 @@ Public Class ApplyTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' TouchPOS: the zip's folders reach the program folder, and each new report is copied into Report
+    ''' unless the user's own is there.
+    ''' </summary>
+    <Fact>
+    Public Sub TouchPOSCopiesTheZipsFoldersAndOnlyNewReports()
+        Sample.Files(Sample.Program, "TouchPOS.exe", "Report/Old.mrt=mine")
+        Sample.Zip("TouchPOS/TouchPOS-2025.1/Build 0003", "TouchPOS.exe", "New Reports/Old.mrt=new old", "New Reports/Sales.mrt=sales")
+        Sample.Folders(Sample.Primary, "VersionHotfix/TouchPOS", "VersionUpgrade/TouchPOS")
+        Sample.StartPrimary()
+        Using boxes As New MessageBoxes(), window = UpdaterWindow.Opened("ProgramName=TouchPOS", $"ProgramPath={Sample.ProgramPath("TouchPOS.exe")}")
+            boxes.Reply("Update Completed", "No")
+            window.Control(Of ToolStripButton)("btnUpdate").PerformClick()
+
+            Assert.Equal({"Check Update", "Update Completed"}, boxes.Captions())
+            Assert.Equal("sales", File.ReadAllText(Path.Combine(Sample.Program, "New Reports/Sales.mrt")))
+            Assert.Equal("sales", File.ReadAllText(Path.Combine(Sample.Program, "Report/Sales.mrt")))
+            Assert.Equal("mine", File.ReadAllText(Path.Combine(Sample.Program, "Report/Old.mrt")))
+        End Using
+    End Sub
+
     <Theory>
     <InlineData(0L, "0 bytes (0 bytes)")>
     <InlineData(1023L, "1023 bytes (1,023 bytes)")>
