@@ -3,12 +3,66 @@
 ''' </summary>
 Public Class LoginInfo
 
-    Public Property FtpServer As String = String.Empty
-    Public Property FtpPort As Integer = 21
-    Public Property UserName As String = String.Empty
-    Public Property Password As String = String.Empty
-    Public Property PasvMode As Boolean = True
-    Public Property Utf8Encoding As Boolean = True
+    Private FFtpServer As String
+    Private FFtpPort As Integer
+    Private FUserName As String
+    Private FPassword As String
+    Private FPasvMode As Boolean
+    Private FUtf8Encoding As Boolean
+
+    Public Property FtpServer() As String
+        Get
+            Return FFtpServer
+        End Get
+        Set(ByVal Value As String)
+            FFtpServer = Value
+        End Set
+    End Property
+
+    Public Property FtpPort() As Integer
+        Get
+            Return FFtpPort
+        End Get
+        Set(ByVal Value As Integer)
+            FFtpPort = Value
+        End Set
+    End Property
+
+    Public Property UserName() As String
+        Get
+            Return FUserName
+        End Get
+        Set(ByVal Value As String)
+            FUserName = Value
+        End Set
+    End Property
+
+    Public Property Password() As String
+        Get
+            Return FPassword
+        End Get
+        Set(ByVal Value As String)
+            FPassword = Value
+        End Set
+    End Property
+
+    Public Property PasvMode() As Boolean
+        Get
+            Return FPasvMode
+        End Get
+        Set(ByVal Value As Boolean)
+            FPasvMode = Value
+        End Set
+    End Property
+
+    Public Property Utf8Encoding() As Boolean
+        Get
+            Return FUtf8Encoding
+        End Get
+        Set(ByVal Value As Boolean)
+            FUtf8Encoding = Value
+        End Set
+    End Property
 
     Public Shared Function LoadConfig() As LoginInfo
         Dim info As New LoginInfo

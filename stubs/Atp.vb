@@ -10,15 +10,11 @@ Imports FluentFTP
 Namespace Atp.IO
 
     Public Enum FileTransferType
-        Ascii
         Binary
     End Enum
 
+    ''' <summary>The type the callers list entries as before they take them as FtpFileInfo.</summary>
     Public Interface IFileInfo
-        ReadOnly Property Name As String
-        ReadOnly Property FullName As String
-        ReadOnly Property IsDirectory As Boolean
-        ReadOnly Property IsFile As Boolean
     End Interface
 
     ''' <summary>
@@ -67,10 +63,10 @@ Namespace Atp.Net
     Public Class FtpFileInfo
         Implements Atp.IO.IFileInfo
 
-        Public ReadOnly Property Name As String Implements Atp.IO.IFileInfo.Name
-        Public ReadOnly Property FullName As String Implements Atp.IO.IFileInfo.FullName
-        Public ReadOnly Property IsDirectory As Boolean Implements Atp.IO.IFileInfo.IsDirectory
-        Public ReadOnly Property IsFile As Boolean Implements Atp.IO.IFileInfo.IsFile
+        Public ReadOnly Property Name As String
+        Public ReadOnly Property FullName As String
+        Public ReadOnly Property IsDirectory As Boolean
+        Public ReadOnly Property IsFile As Boolean
 
         ''' <summary>The callers use it as the entry's name, like Name.</summary>
         Public ReadOnly Property LongName As String
@@ -98,6 +94,7 @@ Namespace Atp.Net
         Public Property Passive As Boolean = True
         ''' <summary>Milliseconds.</summary>
         Public Property Timeout As Integer = 60000
+        ''' <summary>Binary, as FluentFTP transfers by default.</summary>
         Public Property TransferType As Atp.IO.FileTransferType = Atp.IO.FileTransferType.Binary
         ''' <summary>kB per second, 0 = no limit.</summary>
         Public Property MaxDownloadSpeed As Integer
@@ -108,9 +105,6 @@ Namespace Atp.Net
         Public Property SynchronizingObject As ISynchronizeInvoke
 
         Public Event Progress As EventHandler(Of Atp.IO.FileSystemProgressEventArgs)
-
-        Public Sub New()
-        End Sub
 
         Public Sub New(container As IContainer)
             container.Add(Me)
@@ -229,7 +223,6 @@ Namespace Atp.Net
                 .DataConnectionConnectTimeout = Timeout
                 .DataConnectionReadTimeout = Timeout
                 .DataConnectionType = If(Passive, FtpDataConnectionType.AutoPassive, FtpDataConnectionType.AutoActive)
-                .DownloadDataType = If(TransferType = Atp.IO.FileTransferType.Binary, FtpDataType.Binary, FtpDataType.ASCII)
                 .DownloadRateLimit = CUInt(MaxDownloadSpeed)
                 .UploadRateLimit = CUInt(MaxUploadSpeed)
                 .NoopInterval = If(KeepAliveDuringTransfer, KeepAliveInterval * 1000, 0)

@@ -7,20 +7,16 @@ Namespace ComponentSoft.IO
 
     Public Enum FileExistsResolveAction
         Overwrite
-        Skip
     End Enum
 
     Public Enum SymlinksResolveAction
         Ignore
     End Enum
 
-    ''' <summary>Only OnFileExists is applied; a zip holds no symlinks.</summary>
+    ''' <summary>Accepted as given: ExtractAll always overwrites, and a zip holds no symlinks.</summary>
     Public Class TransferOptions
-        Public ReadOnly Property OnFileExists As FileExistsResolveAction
-
         Public Sub New(recursive As Boolean, resolveSymlinks As Boolean, copyFolderTimestamps As Boolean, wildcards As String,
                        onFileExists As FileExistsResolveAction, onSymlink As SymlinksResolveAction, verify As Boolean)
-            Me.OnFileExists = onFileExists
         End Sub
     End Class
 
@@ -48,7 +44,7 @@ Namespace ComponentSoft.Compression
             _archive = ZipFile.Open(LocalFile(path), ZipArchiveMode.Create)
         End Sub
 
-        ''' <summary>Extracts every entry below folder, keeping the entries' folders.</summary>
+        ''' <summary>Extracts every entry below folder, keeping the entries' folders and overwriting.</summary>
         Public Sub ExtractAll(folder As String, options As ComponentSoft.IO.TransferOptions)
             Dim root As String = System.IO.Path.GetFullPath(LocalFile(folder)).TrimEnd(System.IO.Path.DirectorySeparatorChar) & System.IO.Path.DirectorySeparatorChar
             For Each entry As ZipArchiveEntry In _archive.Entries
@@ -56,7 +52,7 @@ Namespace ComponentSoft.Compression
                 If Not target.StartsWith(root) Then Throw New IOException($"Zip entry {entry.FullName} lies outside {folder}.")
                 If entry.Name = "" Then
                     Directory.CreateDirectory(target)
-                ElseIf Not File.Exists(target) OrElse options.OnFileExists = ComponentSoft.IO.FileExistsResolveAction.Overwrite Then
+                Else
                     Directory.CreateDirectory(System.IO.Path.GetDirectoryName(target))
                     entry.ExtractToFile(target, True)
                 End If

@@ -6,8 +6,6 @@ Imports System.ComponentModel
 
 Namespace DevExpress.Utils
     Public Enum DefaultBoolean
-        [True]
-        [False]
         [Default]
     End Enum
     Public Enum HorzAlignment
@@ -62,9 +60,7 @@ Namespace DevExpress.Utils
     End Class
 
     Public Class KeyShortcut
-        Public ReadOnly Property Key As Keys
         Public Sub New(key As Keys)
-            Me.Key = key
         End Sub
     End Class
 End Namespace
@@ -135,12 +131,7 @@ Namespace DevExpress.XtraEditors.Controls
     End Enum
 
     Public Class EditorButton
-        Public ReadOnly Property Kind As ButtonPredefines
-        Public Property Caption As String
-
         Public Sub New(kind As ButtonPredefines, caption As String, width As Integer, enabled As Boolean, visible As Boolean, isLeft As Boolean, imageLocation As ImageLocation, image As Image, shortcut As DevExpress.Utils.KeyShortcut, appearance As DevExpress.Utils.SerializableAppearanceObject, toolTip As String, tag As Object, superTip As Object, enableImageTransparency As Boolean)
-            Me.Kind = kind
-            Me.Caption = caption
         End Sub
     End Class
 
@@ -150,10 +141,6 @@ Namespace DevExpress.XtraEditors.Controls
 
     Public Class ButtonPressedEventArgs
         Inherits EventArgs
-        Public ReadOnly Property Button As EditorButton
-        Public Sub New(button As EditorButton)
-            Me.Button = button
-        End Sub
     End Class
 
     Public Delegate Sub ButtonPressedEventHandler(sender As Object, e As ButtonPressedEventArgs)
@@ -233,10 +220,6 @@ Namespace DevExpress.XtraEditors
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
         Public ReadOnly Property Mask As New Mask.MaskProperties
         Public ReadOnly Property Buttons As New Controls.EditorButtonCollection
-        ''' <summary>What ButtonClick carries: the editor's first button.</summary>
-        Friend Function ButtonPressed() As Controls.ButtonPressedEventArgs
-            Return New Controls.ButtonPressedEventArgs(If(Buttons.Count > 0, Buttons(0), Nothing))
-        End Function
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
         Public Sub EndInit() Implements ISupportInitialize.EndInit
@@ -296,7 +279,6 @@ Namespace DevExpress.XtraEditors
     ''' <summary>A label that sizes itself to its text.</summary>
     Public Class LabelControl
         Inherits Label
-        Implements ISupportInitialize
         Public Sub New()
             AutoSize = True
         End Sub
@@ -308,10 +290,6 @@ Namespace DevExpress.XtraEditors
         Public Property ToolTipIconType As DevExpress.Utils.ToolTipIconType
         Public ReadOnly Property Appearance As New DevExpress.Utils.AppearanceObject
         Public ReadOnly Property LookAndFeel As New DevExpress.LookAndFeel.UserLookAndFeel
-        Public Sub BeginInit() Implements ISupportInitialize.BeginInit
-        End Sub
-        Public Sub EndInit() Implements ISupportInitialize.EndInit
-        End Sub
     End Class
 
     Public Class PanelControl
@@ -416,7 +394,7 @@ Namespace DevExpress.XtraEditors
         Public Event ButtonClick As Controls.ButtonPressedEventHandler
         Public Sub New()
             Dim button As New Button With {.Text = "...", .Dock = DockStyle.Right, .Width = 24, .Cursor = Cursors.Default}
-            AddHandler button.Click, Sub() RaiseEvent ButtonClick(Me, Properties.ButtonPressed())
+            AddHandler button.Click, Sub() RaiseEvent ButtonClick(Me, New Controls.ButtonPressedEventArgs())
             Controls.Add(button)
         End Sub
     End Class
@@ -449,7 +427,7 @@ Namespace DevExpress.XtraEditors
         Private FReopening As Boolean
         Protected Overrides Sub OnDropDown(e As EventArgs)
             Dim before As Integer = Items.Count
-            If Not FReopening Then RaiseEvent ButtonClick(Me, Properties.ButtonPressed())
+            If Not FReopening Then RaiseEvent ButtonClick(Me, New Controls.ButtonPressedEventArgs())
             FReopening = False
             MyBase.OnDropDown(e)
             ' Mono opens the list before this runs: a list that ButtonClick has just filled is opened again.

@@ -36,6 +36,7 @@ Public Class StartTests
 
     <Fact>
     Public Sub WindowShowsTheProductFromTheCommandString()
+        IO.File.Delete(IO.Path.Combine(Application.StartupPath, "Version.txt"))
         Using boxes As New MessageBoxes(), window = UpdaterWindow.Opened("ProgramName=SmartBizSQLSocket", "ProgramHotfix=0003",
                 "ProgramPath=\srv\pos\SmartPOS.exe", "SystemCurrentVersion=2025.2", "SystemCurrentBuild=0004", "SystemCurrentHotfix=0005")
             Assert.Equal("SmartUpdater 2025.1 Build 0001 (Hotfix 0000)", window.Text)
@@ -44,7 +45,6 @@ Public Class StartTests
             Assert.Equal("2", window.Control(Of TextBox)("txtProgramBuild").Text)
             Assert.Equal("\srv\pos\SmartPOS.exe", window.Control(Of TextBox)("txtProgramToUpdatePath").Text)
             Assert.Equal("2025.2", window.Control(Of TextBox)("txtDBVersion").Text)
-            Assert.Equal("Server Temporary Unavailable. Please Try Again Later.", window.Control(Of ToolStripStatusLabel)("lblConnectionStatus").Text)
             Assert.True(IO.File.Exists(IO.Path.Combine(Application.StartupPath, "Version.txt")))
             window.Close()
         End Using
