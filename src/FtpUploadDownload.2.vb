@@ -222,6 +222,7 @@ Partial Public Class FtpUploadDownload
 
             progressBar.Position = 0
             EnableDialog(True)
+            Return False
         End Try
 
         Try
@@ -267,6 +268,7 @@ Partial Public Class FtpUploadDownload
 
             progressBar.Position = 0
             EnableDialog(True)
+            Return False
         End Try
 
         Try
@@ -279,11 +281,12 @@ Partial Public Class FtpUploadDownload
 
             progressBar.Position = 0
             EnableDialog(True)
+            Return False
         End Try
 
         Try
             For Each fileInfo As Atp.Net.FtpFileInfo In client.ListDirectory(SmartClientEmbeddedDB.Instance.FtpProductUpdateDirectory)
-                If fileInfo.Name.Contains(SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion) Then
+                If fileInfo.Name.EndsWith("-" & SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion) Then
                     SmartClientEmbeddedDB.Instance.FtpProgramVersionPath = fileInfo.Name
                 End If
             Next
@@ -422,6 +425,7 @@ Partial Public Class FtpUploadDownload
                         Try
                             File.Delete(Path.Combine(localPath, localFileName))
                             Step02_DownloadUpdate(strProcessType)
+                            Exit For ' that call downloaded every file and disconnected
                         Catch ex As Exception
                             MessageBox.Show($"System unable to remove Incomplete Download File. Please remove it manually.{vbCrLf}{Path.Combine(localPath, localFileName)}",
                             "Delete Incomplete Download File", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -276,6 +276,7 @@ Partial Public Class FtpUploadDownload : Inherits Form
             _connected = False
             progressBar.Position = 0
             EnableDialog(True)
+            Return False
         End Try
 
         Try
@@ -286,13 +287,14 @@ Partial Public Class FtpUploadDownload : Inherits Form
             _connected = False
             progressBar.Position = 0
             EnableDialog(True)
+            Return False
         End Try
 
 
         Try
             For Each fileInfo As FtpFileInfo In client.ListDirectory(SmartClientEmbeddedDB.Instance().FtpProductUpdateDirectory)
 
-                If fileInfo.Name.Contains(SmartClientEmbeddedDB.Instance().ProgramToUpdateVersion) Then
+                If fileInfo.Name.EndsWith("-" & SmartClientEmbeddedDB.Instance().ProgramToUpdateVersion) Then
                     SmartClientEmbeddedDB.Instance().FtpProgramVersionPath = fileInfo.Name
                 End If
             Next
@@ -404,6 +406,7 @@ Partial Public Class FtpUploadDownload : Inherits Form
                         Try
                             File.Delete(Path.Combine(strDownlaodDirectory, fileName))
                             Step02_DownloadUpdate(strProcessType)
+                            Exit For ' that call downloaded every file and disconnected
                         Catch ex As Exception
                             MessageBox.Show(String.Format("System unable to remove Incomplete Download File. Please remove it manually.{0}{1}", ControlChars.NewLine, Path.Combine(strDownlaodDirectory, fileName)), "Delete Incomplete Download File", MessageBoxButtons.OK, MessageBoxIcon.Error)
                         End Try

@@ -126,6 +126,7 @@ Partial Public Class FtpUploadDownload
                 If SmartClientEmbeddedDB.Instance.ProgramToUpdateName = "SmartUpdater" Then
                     Process.Start(SmartClientEmbeddedDB.Instance.GetDownloadToPath(strProcessType) + "\SmartTransfer.exe", SmartClientEmbeddedDB.Instance.ProgramToUpdatePath)
                     Application.Exit()
+                    Return ' SmartTransfer.exe replaces the files: nothing more is done here.
                 End If
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Failed to open SmartTransfer.exe", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -217,6 +218,7 @@ Partial Public Class FtpUploadDownload
                     End If
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "Failed to copy files.", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    GoTo FinishProcess
                 End Try
 
                 If SmartClientEmbeddedDB.Instance.ProgramToUpdateName.ToUpper = "TOUCHFNB" Or SmartClientEmbeddedDB.Instance.ProgramToUpdateName.ToUpper = "TOUCHPOS" Or SmartClientEmbeddedDB.Instance.ProgramToUpdateName.ToUpper = "TOUCHNPOS" Then

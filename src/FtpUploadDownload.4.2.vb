@@ -128,6 +128,7 @@ Partial Public Class FtpUploadDownload
                     Process.Start(SmartClientEmbeddedDB.Instance().GetDownloadToPath() & "\SmartTransfer.exe", SmartClientEmbeddedDB.Instance().ProgramToUpdatePath)
 
                     Application.Exit()
+                    Return
                 End If
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Failed to open SmartTransfer.exe", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -226,6 +227,7 @@ Partial Public Class FtpUploadDownload
                     End If
                 Catch ex As Exception
                     MessageBox.Show(ex.Message, "Failed to copy files.", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Return
                 End Try
 
                 If SmartClientEmbeddedDB.Instance().ProgramToUpdateName.ToUpper = "TOUCHFNB" Or _

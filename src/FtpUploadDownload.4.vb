@@ -212,6 +212,7 @@ DisconnectClient:
     Public Sub RetrieveAvailableUpgrades()
         dsFtpDirectory.Tables("dtUpgrade").Clear()
         dsFtpDirectory.Tables("dtUpgrade").AcceptChanges()
+        FIsUpgradeAvailable = False
 
         Dim strProgramName As String = SmartClientEmbeddedDB.Instance.ProgramToUpdateName
         SmartClientEmbeddedDB.Instance.ProgramToUpdateName = "VersionUpgrade/" & SmartClientEmbeddedDB.Instance.ProgramToUpdateName
@@ -298,21 +299,25 @@ DisconnectClient:
                         Dim strUpgradeBuildNoFtpPath As String = String.Empty
 
                         For Each smartClientFtpProgramFileInfo As Atp.Net.FtpFileInfo In client.ListDirectory(fi.FullName)
+                            ' Keeps the highest build, whatever the listing order.
+                            If strUpgradeBuildNoFtpPath <> String.Empty AndAlso Convert.ToInt32(smartClientFtpProgramFileInfo.Name.Replace("Build ", String.Empty)) < Convert.ToInt32(strUpgradeBuildNoFtpPath.Replace("Build ", String.Empty)) Then Continue For
                             strUpgradeFullPathFtpPath = smartClientFtpProgramFileInfo.FullName
                             strUpgradeVersionFtpPath = strUpgradeFullPathFtpPath.Split("-")(1).Split("/")(0)
                             strUpgradeBuildNoFtpPath = strUpgradeFullPathFtpPath.Split("-")(1).Split("/")(1)
 
                         Next
 
-                        Dim datRow As DataRow = Nothing
-                        datRow = dsFtpDirectory.Tables("dtUpgrade").NewRow()
-                        datRow("FullName") = strUpgradeFullPathFtpPath
-                        datRow("Name") = strUpgradeVersionFtpPath
-                        datRow("BuildNo") = strUpgradeBuildNoFtpPath
-                        datRow("IsLatest") = "N"
-                        datRow("FtpVersionName") = fi.Name
-                        dsFtpDirectory.Tables("dtUpgrade").Rows.Add(datRow)
-                        dsFtpDirectory.AcceptChanges()
+                        If strUpgradeFullPathFtpPath <> String.Empty Then
+                            Dim datRow As DataRow = Nothing
+                            datRow = dsFtpDirectory.Tables("dtUpgrade").NewRow()
+                            datRow("FullName") = strUpgradeFullPathFtpPath
+                            datRow("Name") = strUpgradeVersionFtpPath
+                            datRow("BuildNo") = strUpgradeBuildNoFtpPath
+                            datRow("IsLatest") = "N"
+                            datRow("FtpVersionName") = fi.Name
+                            dsFtpDirectory.Tables("dtUpgrade").Rows.Add(datRow)
+                            dsFtpDirectory.AcceptChanges()
+                        End If
 
                     End If
 
@@ -326,21 +331,25 @@ DisconnectClient:
                         Dim strUpgradeBuildNoFtpPath As String = String.Empty
 
                         For Each smartClientFtpProgramFileInfo As Atp.Net.FtpFileInfo In client.ListDirectory(fi.FullName)
+                            ' Keeps the highest build, whatever the listing order.
+                            If strUpgradeBuildNoFtpPath <> String.Empty AndAlso Convert.ToInt32(smartClientFtpProgramFileInfo.Name.Replace("Build ", String.Empty)) < Convert.ToInt32(strUpgradeBuildNoFtpPath.Replace("Build ", String.Empty)) Then Continue For
                             strUpgradeFullPathFtpPath = smartClientFtpProgramFileInfo.FullName
                             strUpgradeVersionFtpPath = strUpgradeFullPathFtpPath.Split("-")(1).Split("/")(0)
                             strUpgradeBuildNoFtpPath = strUpgradeFullPathFtpPath.Split("-")(1).Split("/")(1)
 
                         Next
 
-                        Dim datRow As DataRow = Nothing
-                        datRow = dsFtpDirectory.Tables("dtUpgrade").NewRow()
-                        datRow("FullName") = strUpgradeFullPathFtpPath
-                        datRow("Name") = strUpgradeVersionFtpPath
-                        datRow("BuildNo") = strUpgradeBuildNoFtpPath
-                        datRow("IsLatest") = "N"
-                        datRow("FtpVersionName") = fi.Name
-                        dsFtpDirectory.Tables("dtUpgrade").Rows.Add(datRow)
-                        dsFtpDirectory.AcceptChanges()
+                        If strUpgradeFullPathFtpPath <> String.Empty Then
+                            Dim datRow As DataRow = Nothing
+                            datRow = dsFtpDirectory.Tables("dtUpgrade").NewRow()
+                            datRow("FullName") = strUpgradeFullPathFtpPath
+                            datRow("Name") = strUpgradeVersionFtpPath
+                            datRow("BuildNo") = strUpgradeBuildNoFtpPath
+                            datRow("IsLatest") = "N"
+                            datRow("FtpVersionName") = fi.Name
+                            dsFtpDirectory.Tables("dtUpgrade").Rows.Add(datRow)
+                            dsFtpDirectory.AcceptChanges()
+                        End If
 
                     End If
 
@@ -348,6 +357,8 @@ DisconnectClient:
             Next
 
             Dim intLoopCount As Integer = 0
+            ' The highest version, then build, is the latest, whatever the listing order.
+            Dim latestRow As DataRow = dsFtpDirectory.Tables("dtUpgrade").Rows.Cast(Of DataRow)().OrderBy(Function(r) Convert.ToDecimal(r("Name"))).ThenBy(Function(r) Convert.ToInt32(r("BuildNo").ToString().Replace("Build ", String.Empty))).LastOrDefault()
 
             For Each xDr As DataRow In dsFtpDirectory.Tables("dtUpgrade").Rows
                 intLoopCount = intLoopCount + 1
@@ -372,7 +383,7 @@ DisconnectClient:
                         End If
                     End If
                 Else
-                    If dsFtpDirectory.Tables("dtUpgrade").Rows.Count = intLoopCount Then
+                    If xDr Is latestRow Then
                         xDr.BeginEdit()
                         xDr("IsLatest") = "Y"
                         xDr.EndEdit()
@@ -468,6 +479,8 @@ DisconnectClient:
             Next
 
             Dim intLoopCount As Integer = 0
+            ' The highest hotfix is the latest, whatever the listing order.
+            Dim latestRow As DataRow = dsFtpDirectory.Tables("dtHotfix").Rows.Cast(Of DataRow)().OrderBy(Function(r) Convert.ToInt32(r("HotfixNo").ToString().Replace("Hotfix ", String.Empty))).LastOrDefault()
             For Each xDr As DataRow In dsFtpDirectory.Tables("dtHotfix").Rows
                 intLoopCount = intLoopCount + 1
                 If strProgramName.ToUpper.Equals("DYNAMOD") Then
@@ -493,7 +506,7 @@ DisconnectClient:
                         End If
                     End If
                 Else
-                    If dsFtpDirectory.Tables("dtHotfix").Rows.Count = intLoopCount Then
+                    If xDr Is latestRow Then
                         xDr.BeginEdit()
                         xDr("IsLatest") = "Y"
                         xDr.EndEdit()

@@ -188,6 +188,7 @@ CleanUp:
     Public Sub RetrieveAvailableUpdates()
         Me.dsFtpDirectory.Tables("dtUpdate").Clear()
         Me.dsFtpDirectory.Tables("dtUpdate").AcceptChanges()
+        Me.FIsUpdateAvailable = False
         Try
             Dim row As DataRow = Nothing
             Dim tdrowCount As Integer

@@ -24,6 +24,7 @@ Partial Public Class FtpUploadDownload
         ' added.
         dsFtpDirectory.Tables("dtUpdate").Clear()
         dsFtpDirectory.Tables("dtUpdate").AcceptChanges()
+        FIsUpdateAvailable = False
 
         Try
             Dim ftpfi As FtpFileInfo
@@ -36,11 +37,10 @@ Partial Public Class FtpUploadDownload
                     Dim LastBuiltBuildNo As Integer = 0
                     For Each file2 As Atp.IO.IFileInfo In client.ListDirectory(ftpfi.FullName)
                         Dim ftpfi2 As FtpFileInfo = file2
-                        ' Keeps the build number of the last entry listed, so the result follows
-                        ' listing order. For example, ".../App-1.5/Build 42" splits on "-" to
-                        ' "1.5/Build 42", then on "/" to "Build 42", giving 42. A "-" earlier in
-                        ' the path shifts these indexes.
-                        LastBuiltBuildNo = Convert.ToInt32(ftpfi2.FullName.Split("-"c)(1).Split("/"c)(1).Replace("Build ", String.Empty))
+                        ' Keeps the highest build number listed, whatever the listing order. For
+                        ' example, ".../App-1.5/Build 42" splits on "-" to "1.5/Build 42", then on
+                        ' "/" to "Build 42", giving 42. A "-" earlier in the path shifts these indexes.
+                        LastBuiltBuildNo = Math.Max(LastBuiltBuildNo, Convert.ToInt32(ftpfi2.FullName.Split("-"c)(1).Split("/"c)(1).Replace("Build ", String.Empty)))
                     Next file2
 
                     If LastBuiltBuildNo > SmartClientEmbeddedDB.Instance.ProgramToUpdateBuildNo Then
@@ -51,9 +51,8 @@ Partial Public Class FtpUploadDownload
                         ' Intelligently, let's download the BuildNo of the recent system version
                         Dim BuildNoToDisplay As Integer = 0
 
-                        ' If no build directory matches the system build number, no row is added.
-                        ' The path fields then keep their earlier values while FIsUpdateAvailable
-                        ' is True.
+                        ' If no build directory matches the system build number, no row is added
+                        ' and no update is offered.
                         If SmartClientEmbeddedDB.Instance.SystemToUpdateBuildNo > SmartClientEmbeddedDB.Instance.ProgramToUpdateBuildNo Then
                             BuildNoToDisplay = SmartClientEmbeddedDB.Instance.SystemToUpdateBuildNo
                         Else
@@ -85,13 +84,14 @@ Partial Public Class FtpUploadDownload
                                 Exit For
                             End If
                         Next file2
+                        FIsUpdateAvailable = dsFtpDirectory.Tables("dtUpdate").Rows.Count > 0
 
                     Else
                         FIsUpdateAvailable = False
                     End If
 
                     ' Only the first directory whose version matches is used. If none matches,
-                    ' FIsUpdateAvailable keeps its previous value.
+                    ' no update is offered.
                     Exit For
                 End If
             Next file

@@ -286,7 +286,7 @@ Partial Public Class FtpUploadDownload
         Dim result As Boolean = False
         Try
             If Not UpdateLoginInfo(True) Then
-                result = False
+                Return False
             End If
 
             EnableDialog(False)

@@ -16,16 +16,18 @@ Public NotInheritable Class Util
         Try
             ' CreateSubKey creates the key if it is missing; any failure is swallowed, so the
             ' value is silently not saved.
-            Dim subKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ComponentSoft\Samples\FtpUploadDownload")
-            subKey.SetValue(keyName, value)
+            Using subKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ComponentSoft\Samples\FtpUploadDownload")
+                subKey.SetValue(keyName, value)
+            End Using
         Catch
         End Try
 	End Sub
 
 	Public Shared Function GetProperty(keyName As String, defaultValue As Object) As Object
         Try
-            Dim subKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ComponentSoft\Samples\FtpUploadDownload")
-            Return subKey.GetValue(keyName, defaultValue)
+            Using subKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ComponentSoft\Samples\FtpUploadDownload")
+                Return subKey.GetValue(keyName, defaultValue)
+            End Using
         Catch
             Return defaultValue
         End Try
@@ -37,10 +39,11 @@ Public NotInheritable Class Util
 
 	Public Shared Function GetIntProperty(keyName As String, defaultValue As Integer) As Integer
         Try
-            Dim subKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ComponentSoft\Samples\FtpUploadDownload")
-            ' A stored value that does not parse as an Integer, or is out of range, returns
-            ' defaultValue instead of throwing.
-            Return Integer.Parse(subKey.GetValue(keyName, defaultValue).ToString())
+            Using subKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ComponentSoft\Samples\FtpUploadDownload")
+                ' A stored value that does not parse as an Integer, or is out of range, returns
+                ' defaultValue instead of throwing.
+                Return Integer.Parse(subKey.GetValue(keyName, defaultValue).ToString())
+            End Using
         Catch
             Return defaultValue
         End Try
@@ -48,9 +51,10 @@ Public NotInheritable Class Util
 
 	Public Shared Function GetLongProperty(keyName As String, defaultValue As Long) As Long
         Try
-            Dim subKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ComponentSoft\Samples\FtpUploadDownload")
-            ' Any stored type is read through ToString, so a value saved as a string still parses.
-            Return Long.Parse(subKey.GetValue(keyName, defaultValue).ToString())
+            Using subKey As RegistryKey = Registry.CurrentUser.CreateSubKey("SOFTWARE\ComponentSoft\Samples\FtpUploadDownload")
+                ' Any stored type is read through ToString, so a value saved as a string still parses.
+                Return Long.Parse(subKey.GetValue(keyName, defaultValue).ToString())
+            End Using
         Catch
             Return defaultValue
         End Try

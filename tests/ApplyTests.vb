@@ -56,6 +56,21 @@ Public Class ApplyTests
         End Using
     End Sub
 
+    ''' <summary>A file that can't be copied (here a file stands where the update has a folder) stops the job before it reports success.</summary>
+    <Fact>
+    Public Sub AFailedCopyIsNotReportedAsSuccess()
+        Sample.Files(Sample.Program, "SmartPOS.exe", "Reports=a file")
+        Sample.Zip("SmartPOS/SmartPOS-2025.1/Build 0003", "SmartPOS.exe", "Reports/Daily.rpt=new")
+        Sample.Folders(Sample.Primary, "VersionHotfix/SmartPOS", "VersionUpgrade/SmartPOS")
+        Sample.StartPrimary()
+        Using boxes As New MessageBoxes(), window = UpdaterWindow.Opened($"ProgramPath={Sample.ProgramPath("SmartPOS.exe")}")
+            window.Control(Of ToolStripButton)("btnUpdate").PerformClick()
+
+            Assert.Equal({"Check Update", "Failed to copy files."}, boxes.Captions())
+            Assert.DoesNotContain("successfully", window.Control(Of Control)("lblAnalyzingNewUpdates").Text)
+        End Using
+    End Sub
+
     ''' <summary>
     ''' A shorter file left in the download folder is resumed: the server sends only the rest. A longer
     ''' one is the -1 answer: the user is told, the file is deleted and downloaded again in full.

@@ -90,6 +90,36 @@ Public Class FtpTests
     End Sub
 
     ''' <summary>
+    ''' Numbers past 9 without leading zeros: the server lists "Build 10" before "Build 9", and the highest
+    ''' build and hotfix are still offered, when the system is at the program's version and when it is ahead.
+    ''' </summary>
+    <Theory>
+    <InlineData("2025.1")>
+    <InlineData("2025.2")>
+    Public Sub TheHighestNumberIsOfferedWhenTheListingPutsItFirst(systemVersion As String)
+        Sample.Folders(Sample.Primary, "SmartPOS/SmartPOS-2025.1/Build 9", "SmartPOS/SmartPOS-2025.1/Build 10",
+                       "VersionHotfix/SmartPOS/SmartPOS-2025.1/Build 0002/Hotfix 9", "VersionHotfix/SmartPOS/SmartPOS-2025.1/Build 0002/Hotfix 10",
+                       "VersionUpgrade/SmartPOS/SmartPOS-2026.1/Build 9", "VersionUpgrade/SmartPOS/SmartPOS-2026.1/Build 10")
+        Sample.StartPrimary()
+        Using boxes As New MessageBoxes(), window = UpdaterWindow.Opened($"SystemCurrentVersion={systemVersion}")
+            Assert.Equal({"Update found for 2025.1 Build 10", "Hot fixes found for 2025.1 Build 0002 Hotfix 10", "Upgrade found for 2026.1 Build 10"}, window.Found())
+        End Using
+    End Sub
+
+    ''' <summary>A system build that the server does not hold offers no update, and the Update button says so.</summary>
+    <Fact>
+    Public Sub ASystemBuildTheServerLacksOffersNoUpdate()
+        Sample.Folders(Sample.Primary, "SmartPOS/SmartPOS-2025.1/Build 0003", "VersionHotfix/SmartPOS", "VersionUpgrade/SmartPOS")
+        Sample.StartPrimary()
+        Using boxes As New MessageBoxes(), window = UpdaterWindow.Opened("SystemCurrentBuild=0004")
+            Assert.Equal("No updates available.", window.Found()(0))
+            window.Control(Of ToolStripButton)("btnUpdate").PerformClick()
+            Assert.Equal({"Check Update"}, boxes.Captions())
+            Assert.True(boxes.Said("No update available."))
+        End Using
+    End Sub
+
+    ''' <summary>
     ''' DynaMod alone takes the system's version and hotfix as the latest, not the newest the server holds.
     ''' </summary>
     <Fact>
