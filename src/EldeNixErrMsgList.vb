@@ -11,6 +11,7 @@ Public Class EldeNixErrMsgList
         If Count > 0 Then
             FExceptObject = New EldeNixException(Text)
             MessageBox.Show(Text, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Throw FExceptObject
         End If
     End Sub
 

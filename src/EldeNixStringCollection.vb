@@ -20,7 +20,7 @@ Public Class EldeNixStringCollection
         End Get
         Set(ByVal value As String)
             Clear()
-            AddRange(value.Split(CType(Nothing, Char())))
+            AddRange(value.Split(ControlChars.Lf))
         End Set
     End Property
 

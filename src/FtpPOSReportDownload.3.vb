@@ -148,6 +148,9 @@ Partial Public Class FtpPOSReportDownload
 
         Dim serverName As String = CStr(cboSQLServerInstanceName.Text)
         Dim Connstr As String = "Data Source=" & serverName & " ;Integrated Security=True;Initial Catalog=master"
+        If Not Me.IsIntegratedSecurity Then
+            Connstr = String.Format("Data Source={0};Initial Catalog=master;User ID={1};Password={2}", serverName, Me.UserName, Me.Password)
+        End If
 
         Dim sqlSelect As String
 
@@ -248,9 +251,9 @@ Partial Public Class FtpPOSReportDownload
 #End Region
 
     Private Sub FtpPOSReportDownload_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Shown
+        DoInitializeFtpLoginInfo()
         btnTestPOSConnection.PerformClick()
 
-        DoInitializeFtpLoginInfo()
         DoRetrieveLocalReportFormat()
     End Sub
 
@@ -309,7 +312,7 @@ Partial Public Class FtpPOSReportDownload
 
             If Me.bsLocalReportFormat.Count > 0 Then
                 selectedRow = CType(Me.bsLocalReportFormat.Current, DataRowView).Row
-                DoRetrieveOnlineReportFormat(selectedRow("FileName").ToString())
+                DoRetrieveOnlineReportFormat(selectedRow("FileNameWithoutExtension").ToString())
             End If
         End Try
     End Sub
@@ -404,8 +407,8 @@ Partial Public Class FtpPOSReportDownload
         dsMaster.Tables(FTableOnlineReportFormat).AcceptChanges()
     End Sub
 
-    Private Sub DoDeployReport()
-        Dim deploymentSuccessful As Boolean = False
+    Private Function DoDeployReport() As Boolean
+        Dim deploymentSuccessful As Boolean = True
 
         If Me.bsLocalReportFormat.Count > 0 Then
             Dim selectedRow As DataRow
@@ -422,15 +425,17 @@ Partial Public Class FtpPOSReportDownload
                 File.Copy(fileSource, fileDestination, True)
             Catch ex As Exception
                 MessageBox.Show(String.Format("Unable to copy file. Please try again. {0}", ex.Message), "Deploy Report", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
             End Try
 
             'run the db script
             If fileSQL <> String.Empty Then
-                RunUpdateScript(fileSQL)
+                deploymentSuccessful = RunUpdateScript(fileSQL)
             End If
 
         End If
-    End Sub
+        Return deploymentSuccessful
+    End Function
 
 #End Region
 
@@ -519,8 +524,9 @@ Partial Public Class FtpPOSReportDownload
 
                 If ipos >= ilsv Then
                     If MessageBox.Show(String.Format("Are you sure you want to use this report format ({0})? You may want to backup the original format before overwritten by system.", selectedRow.Item("FileName").ToString()), "Deploy Report", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                        DoDeployReport()
-                        MessageBox.Show("Report deloyed sucessfully. Please restart POS system in order new report format take effective.", "Deploy Report", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        If DoDeployReport() Then
+                            MessageBox.Show("Report deloyed sucessfully. Please restart POS system in order new report format take effective.", "Deploy Report", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End If
                     End If
                 Else
                     MessageBox.Show(String.Format("Not allowed to deploy. This report format only compatible to version {0}", lastSupportedPOSVersion), "Unable to Deploy Report", MessageBoxButtons.OK, MessageBoxIcon.Warning)
@@ -529,7 +535,7 @@ Partial Public Class FtpPOSReportDownload
         End If
     End Sub
 
-    Public Sub RunUpdateScript(ByVal paramSQLFileName As String)
+    Public Function RunUpdateScript(ByVal paramSQLFileName As String) As Boolean
         Dim fileName As String
         Dim SQLError As String
 
@@ -539,7 +545,7 @@ Partial Public Class FtpPOSReportDownload
             Dim regX As Regex
             Dim lines As String()
 
-            regX = New Regex("^GO", RegexOptions.IgnoreCase Or RegexOptions.Multiline)
+            regX = New Regex("^GO\b", RegexOptions.IgnoreCase Or RegexOptions.Multiline)
 
             lines = regX.Split(File.ReadAllText(fileName))
 
@@ -558,9 +564,11 @@ Partial Public Class FtpPOSReportDownload
 
             If SQLError <> String.Empty Then
                 MessageBox.Show(SQLError, "Failed to execute script", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
             End If
         End If
-    End Sub
+        Return True
+    End Function
 
     Private Sub txtReportDeployPath_ButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles txtReportDeployPath.ButtonClick
         Using FBD As FolderBrowserDialog = New FolderBrowserDialog()

@@ -139,6 +139,9 @@ Partial Public Class FtpPOSReportDownload
 
         Dim servername As String = Me.cboSQLServerInstanceName.Text
         Dim connStr As String = "Data Source=" & servername & " ;Integrated Security=True;Initial Catalog=master"
+        If Not Me.IsIntegratedSecurity Then
+            connStr = String.Format("Data Source={0};Initial Catalog=master;User ID={1};Password={2}", servername, Me.UserName, Me.Password)
+        End If
         Dim sqlCmd As String
         If cboDatabaseName.Properties.Items.Count = 0 Then
             Me.cboDatabaseName.EditValue = "Retrieving...please wait."
@@ -292,7 +295,7 @@ Partial Public Class FtpPOSReportDownload
 
             If Me.bsLocalReportFormat.Count > 0 Then
                 Dim currentRow = DirectCast(Me.bsLocalReportFormat.Current, DataRowView).Row
-                DoRetrieveOnlineReportFormat(currentRow("FileName").ToString)
+                DoRetrieveOnlineReportFormat(currentRow("FileNameWithoutExtension").ToString)
             End If
         End Try
 
@@ -383,7 +386,7 @@ Partial Public Class FtpPOSReportDownload
     End Sub
 
     Private FCanLoadOnlineReportFormat As Boolean = False
-    Private Sub DoDeployReport()
+    Private Function DoDeployReport() As Boolean
         If Me.bsLocalReportFormat.Count > 0 Then
             Dim currentRow = DirectCast(Me.bsOnlineReportFormat.Current, DataRowView).Row
             Dim mrt As String = currentRow("LocalDownloadedFullFileNameMRT").ToString()
@@ -393,13 +396,15 @@ Partial Public Class FtpPOSReportDownload
                 File.Copy(mrt, destFullPath, True)
             Catch ex As Exception
                 MessageBox.Show(String.Format("Unable to copy file. Please try again. {0}", ex.Message), "Deploy Report", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
             End Try
 
             If sqlFilePath <> String.Empty Then
-                RunUpdateScript(sqlFilePath)
+                Return RunUpdateScript(sqlFilePath)
             End If
         End If
-    End Sub
+        Return True
+    End Function
 
     Private Sub DoInitializeFtpLoginInfo()
         client.MaxDownloadSpeed = 0
@@ -464,8 +469,9 @@ Partial Public Class FtpPOSReportDownload
                 If iProductVersion >= iProductVersionServer Then
 
                     If MessageBox.Show(String.Format("Are you sure you want to use this report format ({0})? You may want to backup the original format before overwritten by system.", currentRow("FileName").ToString), "Deploy Report", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
-                        DoDeployReport()
-                        MessageBox.Show("Report deloyed sucessfully. Please restart POS system in order new report format take effective.", "Deploy Report", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        If DoDeployReport() Then
+                            MessageBox.Show("Report deloyed sucessfully. Please restart POS system in order new report format take effective.", "Deploy Report", MessageBoxButtons.OK, MessageBoxIcon.Information)
+                        End If
                     End If
 
                 Else
@@ -476,11 +482,11 @@ Partial Public Class FtpPOSReportDownload
         End If
     End Sub
 
-    Public Sub RunUpdateScript(ByVal paramSQLFileName As String)
+    Public Function RunUpdateScript(ByVal paramSQLFileName As String) As Boolean
 
         Dim fileName As String = paramSQLFileName
         If File.Exists(fileName) Then
-            Dim sqlCommandTerminator As Regex = New Regex("^GO", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
+            Dim sqlCommandTerminator As Regex = New Regex("^GO\b", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
             Dim lSqlCommands As String() = sqlCommandTerminator.Split(File.ReadAllText(fileName))
             Dim message As String = String.Empty
 
@@ -497,9 +503,11 @@ Partial Public Class FtpPOSReportDownload
 
             If message <> String.Empty Then
                 MessageBox.Show(message, "Failed to execute script", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                Return False
             End If
         End If
-    End Sub
+        Return True
+    End Function
 
     Private Sub txtReportDeployPath_ButtonClick(sender As Object, e As ButtonPressedEventArgs) Handles txtReportDeployPath.ButtonClick
         Using dialog As New FolderBrowserDialog

@@ -59,6 +59,7 @@ Public Class SmartSQLClient
     End Function
 
     Public Shared Sub ReInitInstance(ByVal strConnectionString As String)
+        If FInstance IsNot Nothing AndAlso FInstance.SmartSQLClientConnection IsNot Nothing Then FInstance.SmartSQLClientConnection.Dispose()
         FInstance = New SmartSQLClient(strConnectionString)
     End Sub
 

@@ -51,9 +51,10 @@ Public Class SmartSQLClient
     End Function
 
     ''' <summary>
-    ''' Replaces the shared instance; every later Instance() call returns this one.
+    ''' Replaces the shared instance, closing the connection of the one before; every later Instance() call returns this one.
     ''' </summary>
     Public Shared Sub ReInitInstance(ByVal strConnectionString As String)
+        If FInstance IsNot Nothing AndAlso FInstance.SmartSQLClientConnection IsNot Nothing Then FInstance.SmartSQLClientConnection.Dispose()
         FInstance = New SmartSQLClient(strConnectionString)
     End Sub
 

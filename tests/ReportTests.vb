@@ -115,6 +115,11 @@ Public Class ReportTests
                          MessageBoxes.Member(Of TextEdit)(dialog, "txtConnectionString").EditValue)
             ' The report server is set before the test connection lists reports: no null reference.
             Assert.False(boxes.Said("Object reference"))
+            ' The database list signs in as the connection does, with the SQL login.
+            Dim databases = MessageBoxes.Member(Of ComboBoxEdit)(dialog, "cboDatabaseName")
+            databases.DroppedDown = True
+            Assert.True(MessageBoxes.WaitFor(Function() databases.Items.Contains("TouchPOS"), 10))
+            databases.DroppedDown = False
         End Using
     End Sub
 
@@ -123,7 +128,8 @@ Public Class ReportTests
         Using boxes As New MessageBoxes(), dialog As FtpPOSReportDownload = OpenDialog("secret")
             AddDownloadedFormat(dialog, "2025.1 Build 0003",
                                 "UPDATE ReportFormat SET FormatName = 'Classic' WHERE ReportName = 'DailySales';" & vbLf & "GO" & vbLf &
-                                "INSERT INTO ReportDeployLog VALUES ('DailySales', 'Classic');" & vbLf & "GO" & vbLf)
+                                "INSERT INTO ReportDeployLog VALUES ('DailySales', 'Classic');" & vbLf & "GO" & vbLf &
+                                "SELECT FormatName AS" & vbLf & "GoodFormat FROM ReportFormat;" & vbLf)
             MessageBoxes.Member(Of SimpleButton)(dialog, "btnDeployFile").PerformClick()
             Assert.True(boxes.Said("Report deloyed sucessfully"))
             Assert.False(boxes.Said("Failed to execute script"))
@@ -161,8 +167,15 @@ Public Class ReportTests
                 Assert.False(File.Exists(Path.Combine(FFolder, "deploy", "DailySales.MRT")))
                 Assert.NotEqual("Detailed", FormatOf("DailySales"))
 
+                AddDownloadedFormat(dialog, "2025.1 Build 0003", "UPDATE ReportFormat SET FormatName = 'Uncopied';")
+                MessageBoxes.Member(Of ButtonEdit)(dialog, "txtReportDeployPath").Text = Path.Combine(FFolder, "missing") & "/"
+                MessageBoxes.Member(Of SimpleButton)(dialog, "btnDeployFile").PerformClick()
+                Assert.True(boxes.Said("Unable to copy file"))
+                Assert.NotEqual("Uncopied", FormatOf("DailySales"))
+                Assert.False(boxes.Said("Report deloyed sucessfully"))
+
                 File.WriteAllText(Path.Combine(FFolder, "failing.SQL"), "SELECT 1;" & vbLf & "GO" & vbLf & "INSERT INTO ReceiptLayout VALUES (1);" & vbLf)
-                dialog.RunUpdateScript(Path.Combine(FFolder, "failing.SQL"))
+                Assert.False(dialog.RunUpdateScript(Path.Combine(FFolder, "failing.SQL")))
                 Assert.True(boxes.Said("Failed to execute script"))
                 Assert.True(boxes.Said("no such table: ReceiptLayout"))
             End Using
@@ -194,5 +207,17 @@ Public Class ReportTests
                       "Expiry Date cannot equals to or earlier than the News Date.", "Year start not beginning of year"}, errors.ToArray())
         Assert.Equal(errors.Text, Assert.Throws(Of Exception)(Sub() errors.ThrowIfHasError(True)).Message)
         Assert.True(errors.ThrowIfHasError(False))
+        Using boxes As New MessageBoxes()
+            Assert.Equal(errors.Text, Assert.Throws(Of EldeNixException)(Sub() errors.ThrowIfHasError()).Message)
+            Assert.Equal({"Error"}, boxes.Captions())
+        End Using
+    End Sub
+
+    ''' <summary>A quoted value keeps its commas and loses its quotes.</summary>
+    <Fact>
+    Public Sub CertificateSubjectPartsAreReadWhole()
+        Dim commonName = "", country = "", state = "", city = "", organization = "", unit = "", email = ""
+        Security.CertTextExtractor.Extract("CN=pos.example, O=""Acme, Inc."", OU=""Sales, East"", C=MY", commonName, country, state, city, organization, unit, email)
+        Assert.Equal({"pos.example", "Acme, Inc.", "Sales, East", "MY"}, {commonName, organization, unit, country})
     End Sub
 End Class

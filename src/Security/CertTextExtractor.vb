@@ -13,9 +13,11 @@ Friend NotInheritable Class CertTextExtractor
 		state = city
 		countryCode = state
 		commonName = countryCode
-		Dim items() As String = name.Split(New Char() {","c})
+		' A comma inside a quoted value, as in O="Acme, Inc.", does not end the item, and the quotes are dropped.
+		Dim items() As String = System.Text.RegularExpressions.Regex.Split(name, ",(?=(?:[^""]*""[^""]*"")*[^""]*$)")
 		For Each item As String In items
 			Dim pair() As String = item.TrimStart(New Char() {" "c}).Split(New Char() {"="c})
+			If pair.Length > 1 Then pair(1) = pair(1).Trim(""""c)
 
 			' Keys match case-sensitively; unknown keys are skipped, and a repeated key keeps its
 			' last value.
