@@ -143,6 +143,8 @@ CleanUp:
 
                     Dim tempFullName As String = String.Empty
                     For Each buildInfo As FtpFileInfo In client.ListDirectory(fileinfo.FullName)
+                        ' Keeps the highest build, whatever the listing order.
+                        If tempFullName <> String.Empty AndAlso Convert.ToInt32(buildInfo.Name.Replace("Build ", String.Empty)) < Convert.ToInt32(tempFullName.Split("/"c).Last().Replace("Build ", String.Empty)) Then Continue For
                         tempFullName = buildInfo.FullName
                     Next
 
@@ -151,7 +153,7 @@ CleanUp:
                     row("FullName") = tempFullName
                     row("Name") = tempFullName.Split("-"c)(1).Split("/"c)(0)
                     row("BuildNo") = tempFullName.Split("-"c)(1).Split("/"c)(1)
-                    row("IsLatest") = "N" ' Not All Latest, Only last row will add "Y"
+                    row("IsLatest") = "N" ' Not All Latest, Only the highest row will add "Y"
 
                     row("FtpVersionName") = fileinfo.Name
                     Me.dsFtpDirectory.Tables("dtUpgrade").Rows.Add(row)
@@ -160,9 +162,10 @@ CleanUp:
             Next
 
             tdrowCount = 0
+            Dim latestRow As DataRow = Me.dsFtpDirectory.Tables("dtUpgrade").Rows.Cast(Of DataRow)().OrderBy(Function(r) Convert.ToDecimal(r("Name"))).ThenBy(Function(r) Convert.ToInt32(r("BuildNo").ToString().Replace("Build ", String.Empty))).LastOrDefault()
             For Each tRow As DataRow In Me.dsFtpDirectory.Tables("dtUpgrade").Rows
                 tdrowCount = tdrowCount + 1
-                If Me.dsFtpDirectory.Tables("dtUpgrade").Rows.Count = tdrowCount Then
+                If tRow Is latestRow Then
                     tRow.BeginEdit()
                     tRow("IsLatest") = "Y"
                     tRow.EndEdit()
@@ -207,7 +210,7 @@ CleanUp:
                             row("FullName") = tempFullName
                             row("Name") = tempFullName.Split("-"c)(1).Split("/"c)(0)
                             row("BuildNo") = tempFullName.Split("-"c)(1).Split("/"c)(1)
-                            row("IsLatest") = "N" ' Not All Latest, Only last row will add "Y"
+                            row("IsLatest") = "N" ' Not All Latest, Only the highest row will add "Y"
 
 
                             row("FtpVersionName") = fileinfo.Name
@@ -220,9 +223,10 @@ CleanUp:
             Next
 
             tdrowCount = 0
+            Dim latestRow As DataRow = Me.dsFtpDirectory.Tables("dtUpdate").Rows.Cast(Of DataRow)().OrderBy(Function(r) Convert.ToInt32(r("BuildNo").ToString().Replace("Build ", String.Empty))).LastOrDefault()
             For Each tRow As DataRow In Me.dsFtpDirectory.Tables("dtUpdate").Rows
                 tdrowCount = tdrowCount + 1
-                If Me.dsFtpDirectory.Tables("dtUpdate").Rows.Count = tdrowCount Then
+                If tRow Is latestRow Then
                     tRow.BeginEdit()
                     tRow("IsLatest") = "Y"
                     tRow.EndEdit()

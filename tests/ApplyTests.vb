@@ -156,11 +156,11 @@ Public Class ApplyTests
         End Using
     End Sub
 
-    ''' <summary>SmartERP: the backup holds the replaced files of the subfolders too, under their relative paths.</summary>
+    ''' <summary>SmartERP: the backup holds the replaced files of the subfolders too, under their relative paths, spaces kept.</summary>
     <Fact>
     Public Sub SmartERPBacksUpSubfoldersToo()
-        Sample.Files(Sample.Program, "SmartERP.exe", "Reports/Daily.rpt=old daily", "Reports/Kept.rpt=kept")
-        Sample.Zip("SmartERP/SmartERP-2025.1/Build 0003", "SmartERP.exe", "Reports/Daily.rpt=new daily", "Reports/Monthly.rpt=new monthly")
+        Sample.Files(Sample.Program, "SmartERP.exe", "Sales Reports/Daily.rpt=old daily", "Sales Reports/Kept.rpt=kept")
+        Sample.Zip("SmartERP/SmartERP-2025.1/Build 0003", "SmartERP.exe", "Sales Reports/Daily.rpt=new daily", "Sales Reports/Monthly.rpt=new monthly")
         Sample.Folders(Sample.Primary, "VersionHotfix/SmartERP", "VersionUpgrade/SmartERP")
         Sample.StartPrimary()
         Using boxes As New MessageBoxes(), window = UpdaterWindow.Opened("ProgramName=SmartERP", $"ProgramPath={Sample.ProgramPath("SmartERP.exe")}")
@@ -168,12 +168,12 @@ Public Class ApplyTests
             window.Control(Of ToolStripButton)("btnUpdate").PerformClick()
 
             Assert.Equal({"Check Update", "Update Completed"}, boxes.Captions())
-            Assert.Equal("new daily", File.ReadAllText(Path.Combine(Sample.Program, "Reports/Daily.rpt")))
-            Assert.Equal("new monthly", File.ReadAllText(Path.Combine(Sample.Program, "Reports/Monthly.rpt")))
+            Assert.Equal("new daily", File.ReadAllText(Path.Combine(Sample.Program, "Sales Reports/Daily.rpt")))
+            Assert.Equal("new monthly", File.ReadAllText(Path.Combine(Sample.Program, "Sales Reports/Monthly.rpt")))
             Dim backup = Directory.GetFiles(Path.Combine(Sample.Program, "Online Updates", "Update"), "*.zip").Single()
             Dim saved = Sample.Entries(backup)
-            Assert.Equal({"Reports/Daily.rpt", "SmartERP.exe"}, saved.Keys.OrderBy(Function(k) k))
-            Assert.Equal("old daily", saved("Reports/Daily.rpt"))
+            Assert.Equal({"Sales Reports/Daily.rpt", "SmartERP.exe"}, saved.Keys.OrderBy(Function(k) k))
+            Assert.Equal("old daily", saved("Sales Reports/Daily.rpt"))
         End Using
     End Sub
 
