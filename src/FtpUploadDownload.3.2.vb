@@ -168,7 +168,7 @@ Partial Public Class FtpUploadDownload : Inherits Form
         Dim aFlag As Boolean = False
         Try
             If Not UpdateLoginInfo(True) Then
-                aFlag = False
+                Return False
             End If
 
             EnableDialog(False)
@@ -234,6 +234,7 @@ Partial Public Class FtpUploadDownload : Inherits Form
             _connected = False
             progressBar.Position = 0
             EnableDialog(True)
+            Return False
         End Try
 
         Try
