@@ -1,4 +1,0 @@
-Partial Class FtpPOSReportDownload
-    Inherits System.Windows.Forms.Form
-
-End Class
