@@ -3,7 +3,6 @@ Imports System.IO.Compression
 Imports System.Threading
 Imports Atp.Net
 Imports ComponentSoft.Compression
-Imports DevExpress.XtraEditors.Drawing
 
 Partial Public Class FtpUploadDownload
     Inherits System.Windows.Forms.Form

@@ -1,8 +1,6 @@
 Imports System.Windows.Forms
 Imports System.IO
 Imports Atp.Net
-Imports Atp.FileSystem
-Imports UltimateFileSystem
 
 Partial Public Class FtpUploadDownload
     Inherits System.Windows.Forms.Form

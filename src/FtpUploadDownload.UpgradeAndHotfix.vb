@@ -4,9 +4,7 @@ Imports Atp.IO
 Imports Atp.Net
 Imports System.Security.Cryptography.X509Certificates
 
-Imports FtpSamples.App_Code
 Imports System.Text
-Imports UltimateZip
 
 Partial Public Class FtpUploadDownload
     Inherits System.Windows.Forms.Form

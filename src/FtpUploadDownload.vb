@@ -2,12 +2,7 @@ Imports System.ComponentModel
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Text
-Imports Atp.FileSystem
-Imports Atp.FrameworkBase.VBAPI.Internet.FTP
-Imports Atp.FrameworkBase.VBAPI
-Imports AtpSystem
 Imports System.Data.SqlClient
-Imports Atp.Ftp
 
 
 Partial Public Class FtpUploadDownload
