@@ -5,7 +5,6 @@ Imports System.IO
 Imports System.Security.Permissions
 Imports System.Text
 Imports System.Threading
-Imports UltimateZip
 
 Partial Public Class FtpUploadDownload
     Inherits System.Windows.Forms.Form
@@ -23,12 +22,10 @@ Partial Public Class FtpUploadDownload
     End Sub
 
     Private Sub DoWriteVersionFile()
-        Dim sbVersion As New StringBuilder()
-        sbVersion.Append(String.Format("{0} {1} Build {2} Hotfix {3}", "SmartUpdater", "2025.1", "0001", "0000"))
         Dim strVersionFile As String = String.Format("{0}\Version.txt", Application.StartupPath)
         Try
             Dim writer As StreamWriter = My.Computer.FileSystem.OpenTextFileWriter(strVersionFile, False)
-            writer.Write(sbVersion.ToString())
+            writer.Write(String.Format("{0} {1} Build {2} Hotfix {3}", SmartClientEmbeddedDB.SmartProgramName, SmartClientEmbeddedDB.SmartProgramVersion, SmartClientEmbeddedDB.SmartProgramBuild, SmartClientEmbeddedDB.SmartProgramHotfix))
             writer.Close()
         Catch ex As Exception
         End Try
@@ -36,17 +33,17 @@ Partial Public Class FtpUploadDownload
 
     Private Sub FtpUploadDownload_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         DoWriteVersionFile()
-        Me.Text = String.Format("{0} {1} Build {2} (Hotfix {3})", "SmartUpdater", "2025.1", "0001", "0000")
+        Me.Text = String.Format("{0} {1} Build {2} (Hotfix {3})", SmartClientEmbeddedDB.SmartProgramName, SmartClientEmbeddedDB.SmartProgramVersion, SmartClientEmbeddedDB.SmartProgramBuild, SmartClientEmbeddedDB.SmartProgramHotfix)
 
         Call HidePanelCheck()
         If SmartClientEmbeddedDB.Instance.ExternalProgramInputParam = String.Empty Then
             SmartClientEmbeddedDB.Instance.ExternalProgramInputParam = (
-                "ProgramName=SmartUpdater;" &
-                "ProgramVersion=2025.1;" &
-                "ProgramBuild=0001;" &
+                "ProgramName=" & SmartClientEmbeddedDB.SmartProgramName & ";" &
+                "ProgramVersion=" & SmartClientEmbeddedDB.SmartProgramVersion & ";" &
+                "ProgramBuild=" & SmartClientEmbeddedDB.SmartProgramBuild & ";" &
                 "ProgramPath=" & Application.ExecutablePath & ";" &
-                "SystemCurrentVersion=2025.1;" &
-                "SystemCurrentBuild=0001"
+                "SystemCurrentVersion=" & SmartClientEmbeddedDB.SmartProgramVersion & ";" &
+                "SystemCurrentBuild=" & SmartClientEmbeddedDB.SmartProgramBuild
             )
         End If
 
