@@ -45,7 +45,7 @@ Partial Class FtpPOSReportDownload
     Friend WithEvents DataColumn9 As System.Data.DataColumn
     Private WithEvents client As Atp.Net.Ftp
     Friend WithEvents bsOnlineReportFormat As System.Windows.Forms.BindingSource
-    Friend WithEvents txtDownloadAutomatically As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkDownloadAutomatically As DevExpress.XtraEditors.CheckEdit
     Friend WithEvents DataColumn11 As System.Data.DataColumn
     Friend WithEvents DataColumn12 As System.Data.DataColumn
     Friend WithEvents DataColumn13 As System.Data.DataColumn

@@ -490,7 +490,7 @@ Partial Public Class FtpPOSReportDownload
     Private Sub lstLocalReportFormat_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lstLocalReportFormat.SelectedIndexChanged
         Dim selectedRow As DataRow
         If Me.bsLocalReportFormat.Count > 0 Then
-            If Me.txtDownloadAutomatically.Checked And FCanLoadOnlineReportFormat Then
+            If Me.chkDownloadAutomatically.Checked And FCanLoadOnlineReportFormat Then
                 selectedRow = CType(Me.bsLocalReportFormat.Current, DataRowView).Row
                 DoRetrieveOnlineReportFormat(selectedRow("FileNameWithoutExtension").ToString())
             End If

@@ -76,7 +76,7 @@ Partial Class FtpPOSReportDownload
         Me.lstLocalReportFormat = New DevExpress.XtraEditors.ListBoxControl()
         Me.bsLocalReportFormat = New System.Windows.Forms.BindingSource(Me.components)
         Me.gcReportDeployPath = New DevExpress.XtraEditors.GroupControl()
-        Me.txtDownloadAutomatically = New DevExpress.XtraEditors.CheckEdit()
+        Me.chkDownloadAutomatically = New DevExpress.XtraEditors.CheckEdit()
         Me.txtReportDeployPath = New DevExpress.XtraEditors.ButtonEdit()
         Me.client = New Atp.Net.Ftp(Me.components)
         CType(Me.pnlTop, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -115,7 +115,7 @@ Partial Class FtpPOSReportDownload
         CType(Me.bsLocalReportFormat, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.gcReportDeployPath, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.gcReportDeployPath.SuspendLayout()
-        CType(Me.txtDownloadAutomatically.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.chkDownloadAutomatically.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.txtReportDeployPath.Properties, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
         '
@@ -1395,7 +1395,7 @@ Partial Class FtpPOSReportDownload
         Me.gcReportDeployPath.CaptionImageLocation = DevExpress.Utils.GroupElementLocation.[Default]
         Me.gcReportDeployPath.CaptionLocation = DevExpress.Utils.Locations.[Default]
         Me.gcReportDeployPath.ContentImageAlignment = System.Drawing.ContentAlignment.MiddleCenter
-        Me.gcReportDeployPath.Controls.Add(Me.txtDownloadAutomatically)
+        Me.gcReportDeployPath.Controls.Add(Me.chkDownloadAutomatically)
         Me.gcReportDeployPath.Controls.Add(Me.txtReportDeployPath)
         Me.gcReportDeployPath.Dock = System.Windows.Forms.DockStyle.Top
         Me.gcReportDeployPath.Location = New System.Drawing.Point(0, 0)
@@ -1405,47 +1405,47 @@ Partial Class FtpPOSReportDownload
         Me.gcReportDeployPath.TabIndex = 0
         Me.gcReportDeployPath.Text = "Report Path"
         '
-        'txtDownloadAutomatically
+        'chkDownloadAutomatically
         '
-        Me.txtDownloadAutomatically.AllowHtmlTextInToolTip = DevExpress.Utils.DefaultBoolean.[Default]
-        Me.txtDownloadAutomatically.EditValue = True
-        Me.txtDownloadAutomatically.Location = New System.Drawing.Point(10, 60)
-        Me.txtDownloadAutomatically.Name = "txtDownloadAutomatically"
-        Me.txtDownloadAutomatically.Properties.AccessibleRole = System.Windows.Forms.AccessibleRole.[Default]
-        Me.txtDownloadAutomatically.Properties.Appearance.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
-        Me.txtDownloadAutomatically.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
-        Me.txtDownloadAutomatically.Properties.Appearance.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
-        Me.txtDownloadAutomatically.Properties.Appearance.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
-        Me.txtDownloadAutomatically.Properties.Appearance.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
-        Me.txtDownloadAutomatically.Properties.Appearance.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceDisabled.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
-        Me.txtDownloadAutomatically.Properties.AppearanceDisabled.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceDisabled.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceDisabled.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceDisabled.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceDisabled.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceFocused.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
-        Me.txtDownloadAutomatically.Properties.AppearanceFocused.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceFocused.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceFocused.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceFocused.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceFocused.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceReadOnly.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
-        Me.txtDownloadAutomatically.Properties.AppearanceReadOnly.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceReadOnly.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceReadOnly.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceReadOnly.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
-        Me.txtDownloadAutomatically.Properties.AppearanceReadOnly.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
-        Me.txtDownloadAutomatically.Properties.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
-        Me.txtDownloadAutomatically.Properties.Caption = "Show Online Format Automatically (Download related files)"
-        Me.txtDownloadAutomatically.Properties.CheckStyle = DevExpress.XtraEditors.Controls.CheckStyles.[Default]
-        Me.txtDownloadAutomatically.Properties.EditValueChangedFiringMode = DevExpress.XtraEditors.Controls.EditValueChangedFiringMode.Default
-        Me.txtDownloadAutomatically.Properties.ExportMode = DevExpress.XtraEditors.Repository.ExportMode.Default
-        Me.txtDownloadAutomatically.Properties.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.Skin
-        Me.txtDownloadAutomatically.Properties.NullStyle = DevExpress.XtraEditors.Controls.StyleIndeterminate.Unchecked
-        Me.txtDownloadAutomatically.Size = New System.Drawing.Size(389, 19)
-        Me.txtDownloadAutomatically.TabIndex = 1
-        Me.txtDownloadAutomatically.ToolTipIconType = DevExpress.Utils.ToolTipIconType.None
+        Me.chkDownloadAutomatically.AllowHtmlTextInToolTip = DevExpress.Utils.DefaultBoolean.[Default]
+        Me.chkDownloadAutomatically.EditValue = True
+        Me.chkDownloadAutomatically.Location = New System.Drawing.Point(10, 60)
+        Me.chkDownloadAutomatically.Name = "chkDownloadAutomatically"
+        Me.chkDownloadAutomatically.Properties.AccessibleRole = System.Windows.Forms.AccessibleRole.[Default]
+        Me.chkDownloadAutomatically.Properties.Appearance.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.chkDownloadAutomatically.Properties.Appearance.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.chkDownloadAutomatically.Properties.Appearance.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.chkDownloadAutomatically.Properties.Appearance.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.chkDownloadAutomatically.Properties.Appearance.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.chkDownloadAutomatically.Properties.Appearance.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceDisabled.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.chkDownloadAutomatically.Properties.AppearanceDisabled.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceDisabled.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceDisabled.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceDisabled.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceDisabled.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceFocused.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.chkDownloadAutomatically.Properties.AppearanceFocused.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceFocused.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceFocused.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceFocused.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceFocused.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceReadOnly.GradientMode = System.Drawing.Drawing2D.LinearGradientMode.Horizontal
+        Me.chkDownloadAutomatically.Properties.AppearanceReadOnly.TextOptions.HAlignment = DevExpress.Utils.HorzAlignment.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceReadOnly.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceReadOnly.TextOptions.Trimming = DevExpress.Utils.Trimming.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceReadOnly.TextOptions.VAlignment = DevExpress.Utils.VertAlignment.Default
+        Me.chkDownloadAutomatically.Properties.AppearanceReadOnly.TextOptions.WordWrap = DevExpress.Utils.WordWrap.Default
+        Me.chkDownloadAutomatically.Properties.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.chkDownloadAutomatically.Properties.Caption = "Show Online Format Automatically (Download related files)"
+        Me.chkDownloadAutomatically.Properties.CheckStyle = DevExpress.XtraEditors.Controls.CheckStyles.[Default]
+        Me.chkDownloadAutomatically.Properties.EditValueChangedFiringMode = DevExpress.XtraEditors.Controls.EditValueChangedFiringMode.Default
+        Me.chkDownloadAutomatically.Properties.ExportMode = DevExpress.XtraEditors.Repository.ExportMode.Default
+        Me.chkDownloadAutomatically.Properties.LookAndFeel.Style = DevExpress.LookAndFeel.LookAndFeelStyle.Skin
+        Me.chkDownloadAutomatically.Properties.NullStyle = DevExpress.XtraEditors.Controls.StyleIndeterminate.Unchecked
+        Me.chkDownloadAutomatically.Size = New System.Drawing.Size(389, 19)
+        Me.chkDownloadAutomatically.TabIndex = 1
+        Me.chkDownloadAutomatically.ToolTipIconType = DevExpress.Utils.ToolTipIconType.None
         '
         'txtReportDeployPath
         '
@@ -1554,7 +1554,7 @@ Partial Class FtpPOSReportDownload
         CType(Me.bsLocalReportFormat, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.gcReportDeployPath, System.ComponentModel.ISupportInitialize).EndInit()
         Me.gcReportDeployPath.ResumeLayout(False)
-        CType(Me.txtDownloadAutomatically.Properties, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.chkDownloadAutomatically.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.txtReportDeployPath.Properties, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
 

@@ -131,7 +131,7 @@ Partial Public Class FtpPOSReportDownload
     End Sub
 
     Private Sub cboDatabaseName_ButtonClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraEditors.Controls.ButtonPressedEventArgs) Handles cboDatabaseName.ButtonClick
-        Dim l As New List(Of String)
+        Dim databaseNames As New List(Of String)
         If Me.cboSQLServerInstanceName.Text = "" Then
             MessageBox.Show("You must select a server.", "Retrieve Database", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Return
@@ -151,10 +151,10 @@ Partial Public Class FtpPOSReportDownload
                 Dim cmd As New SqlCommand(sqlCmd, conn)
                 Dim rdr As SqlDataReader = cmd.ExecuteReader()
                 While rdr.Read()
-                    l.Add(rdr(0).ToString)
+                    databaseNames.Add(rdr(0).ToString)
                 End While
 
-                Me.cboDatabaseName.Properties.Items.AddRange(l)
+                Me.cboDatabaseName.Properties.Items.AddRange(databaseNames)
             End Using
         End If
     End Sub
@@ -447,7 +447,7 @@ Partial Public Class FtpPOSReportDownload
 
     Private Sub lstLocalReportFormat_SelectedIndexChanged(sender As Object, e As EventArgs) Handles lstLocalReportFormat.SelectedIndexChanged
         If Me.bsLocalReportFormat.Count > 0 Then
-            If txtDownloadAutomatically.Checked And FCanLoadOnlineReportFormat Then
+            If chkDownloadAutomatically.Checked And FCanLoadOnlineReportFormat Then
                 Dim currentrow = DirectCast(Me.bsLocalReportFormat.Current, DataRowView).Row
                 DoRetrieveOnlineReportFormat(currentrow("FileNameWithoutExtension").ToString())
             End If
@@ -464,9 +464,9 @@ Partial Public Class FtpPOSReportDownload
 
                 Dim productVersion As String = SmartUpdaterInfo.Instance.POSVersion
                 Dim productVersionServer As String = lines(0)
-                Dim iProductVersion As Integer = Convert.ToInt32(productVersion.Substring(productVersion.Length - 4, 4).Trim())
-                Dim iProductVersionServer As Integer = Convert.ToInt32(productVersionServer.Substring(productVersionServer.Length - 4, 4).Trim())
-                If iProductVersion >= iProductVersionServer Then
+                Dim iProductBuildNo As Integer = Convert.ToInt32(productVersion.Substring(productVersion.Length - 4, 4).Trim())
+                Dim iProductBuildNoServer As Integer = Convert.ToInt32(productVersionServer.Substring(productVersionServer.Length - 4, 4).Trim())
+                If iProductBuildNo >= iProductBuildNoServer Then
 
                     If MessageBox.Show(String.Format("Are you sure you want to use this report format ({0})? You may want to backup the original format before overwritten by system.", currentRow("FileName").ToString), "Deploy Report", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                         If DoDeployReport() Then

@@ -119,7 +119,7 @@ Partial Public Class FtpUploadDownload : Inherits Form
 #Region "Check Update Related"
 
 
-    Private Sub UpdateLoginForm()
+    Private Sub LoadLoginSettings()
         _loginSettings = LoginInfo.LoadConfig()
     End Sub
 
@@ -450,7 +450,7 @@ Partial Public Class FtpUploadDownload : Inherits Form
         If _exception Then
             Close()
         End If
-        UpdateLoginForm()
+        LoadLoginSettings()
     End Sub
 
     Protected Overrides Sub OnClosing(ByVal e As System.ComponentModel.CancelEventArgs)

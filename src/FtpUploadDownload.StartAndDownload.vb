@@ -105,7 +105,7 @@ Partial Public Class FtpUploadDownload
             End If
         End With
 
-        Call Step00_DownloadProductChangeLog()
+        Call Step00_CheckAvailableUpdates()
     End Sub
 
     Private Sub FtpUploadDownload_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing

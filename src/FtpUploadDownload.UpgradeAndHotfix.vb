@@ -122,7 +122,7 @@ Partial Public Class FtpUploadDownload
         End Try
     End Sub
 
-    Private Sub Step00_DownloadProductChangeLog()
+    Private Sub Step00_CheckAvailableUpdates()
 
         If Not client.IsConnected Then
             If Not Me.UpdateLoginInfo(True) Then
@@ -216,15 +216,15 @@ DisconnectClient:
         SmartClientEmbeddedDB.Instance.ProgramToUpdateName = "VersionUpgrade/" & SmartClientEmbeddedDB.Instance.ProgramToUpdateName
 
         Try
-            Dim strProgramLastestVer As Decimal = Convert.ToDecimal(SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion)
-            Dim strSystemLastestVer As Decimal = Convert.ToDecimal(SmartClientEmbeddedDB.Instance.SystemToUpdateVersion)
-            Dim strFTPDownloadVerQueried As Decimal = 0
+            Dim decProgramLatestVer As Decimal = Convert.ToDecimal(SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion)
+            Dim decSystemLatestVer As Decimal = Convert.ToDecimal(SmartClientEmbeddedDB.Instance.SystemToUpdateVersion)
+            Dim decFTPDownloadVerQueried As Decimal = 0
 
             Dim ftpProgramDirListResults = client.ListDirectory(SmartClientEmbeddedDB.Instance.FtpProductUpdateDirectory)
             For Each fi As Atp.Net.FtpFileInfo In ftpProgramDirListResults
 
-                Dim strProgramUpdateVer As Decimal = Convert.ToDecimal(fi.Name.Split("-")(1))
-                strFTPDownloadVerQueried = strProgramUpdateVer
+                Dim decProgramUpdateVer As Decimal = Convert.ToDecimal(fi.Name.Split("-")(1))
+                decFTPDownloadVerQueried = decProgramUpdateVer
 
                 'If latest program version number = latest system version number (means no system version update), 
                 '   check against all the program update which larger than the program version in Smartclient computer 
@@ -236,7 +236,7 @@ DisconnectClient:
                 'Endif
                 If SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion < SmartClientEmbeddedDB.Instance.SystemToUpdateVersion Then
 
-                    If strProgramUpdateVer > Convert.ToDecimal(SmartClientEmbeddedDB.Instance.SystemToUpdateVersion) Then
+                    If decProgramUpdateVer > Convert.ToDecimal(SmartClientEmbeddedDB.Instance.SystemToUpdateVersion) Then
 
                         Dim strUpgradeFullPathFtpPath As String = String.Empty
                         Dim strUpgradeVersionFtpPath As String = String.Empty
@@ -258,7 +258,7 @@ DisconnectClient:
                             dsFtpDirectory.AcceptChanges()
                         Next
 
-                    ElseIf strProgramUpdateVer = Convert.ToDecimal(SmartClientEmbeddedDB.Instance.SystemToUpdateVersion) Then
+                    ElseIf decProgramUpdateVer = Convert.ToDecimal(SmartClientEmbeddedDB.Instance.SystemToUpdateVersion) Then
 
 
                         Dim strUpgradeFullPathFtpPath As String = String.Empty
@@ -290,7 +290,7 @@ DisconnectClient:
 
                     ' Means already latest System Version Update, but filter only for those the Program Version longer than current Program Version
 
-                    If strProgramUpdateVer > Convert.ToDecimal(SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion) Then
+                    If decProgramUpdateVer > Convert.ToDecimal(SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion) Then
 
                         Dim strUpgradeFullPathFtpPath As String = String.Empty
                         Dim strUpgradeVersionFtpPath As String = String.Empty
@@ -322,7 +322,7 @@ DisconnectClient:
                 ElseIf (SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion > SmartClientEmbeddedDB.Instance.SystemToUpdateVersion) Then
 
                     ' Just filter the program update number have to larger than program update version number from smartclient running
-                    If strProgramUpdateVer > Convert.ToDecimal(SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion) Then
+                    If decProgramUpdateVer > Convert.ToDecimal(SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion) Then
 
                         Dim strUpgradeFullPathFtpPath As String = String.Empty
                         Dim strUpgradeVersionFtpPath As String = String.Empty
@@ -362,15 +362,15 @@ DisconnectClient:
                 intLoopCount = intLoopCount + 1
 
                 If strProgramName.ToUpper.Equals("DYNAMOD") Then
-                    If strFTPDownloadVerQueried > strProgramLastestVer Then
-                        Dim strCompareUpdateVer As Decimal = 0
-                        If strSystemLastestVer > strProgramLastestVer Then
-                            strCompareUpdateVer = strSystemLastestVer
+                    If decFTPDownloadVerQueried > decProgramLatestVer Then
+                        Dim decCompareUpdateVer As Decimal = 0
+                        If decSystemLatestVer > decProgramLatestVer Then
+                            decCompareUpdateVer = decSystemLatestVer
                         Else
-                            strCompareUpdateVer = strFTPDownloadVerQueried
+                            decCompareUpdateVer = decFTPDownloadVerQueried
                         End If
 
-                        If strCompareUpdateVer = Convert.ToDecimal(xDr("Name")) Then
+                        If decCompareUpdateVer = Convert.ToDecimal(xDr("Name")) Then
                             xDr.BeginEdit()
                             xDr("IsLatest") = "Y"
                             xDr.EndEdit()
@@ -418,8 +418,8 @@ DisconnectClient:
             Dim ftpProgramDirListResults = client.ListDirectory(SmartClientEmbeddedDB.Instance.FtpProductUpdateDirectory)
 
             For Each fi As Atp.Net.FtpFileInfo In ftpProgramDirListResults
-                Dim strProgramUpdateVer As Decimal = Convert.ToDecimal(fi.Name.Split("-")(1))
-                If Convert.ToDecimal(SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion) = strProgramUpdateVer Then
+                Dim decProgramUpdateVer As Decimal = Convert.ToDecimal(fi.Name.Split("-")(1))
+                If Convert.ToDecimal(SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion) = decProgramUpdateVer Then
 
                     Dim strFtpVerFullPath As String = String.Empty
                     Dim strUpdateVersionFtpPath As String = String.Empty

@@ -87,7 +87,7 @@ Partial Public Class FtpUploadDownload
         If _exception Then
             Close()
         End If
-        UpdateLoginForm()
+        LoadLoginSettings()
     End Sub
 
     Public ReadOnly Property RemoteFileSize() As Long
@@ -225,7 +225,7 @@ Partial Public Class FtpUploadDownload
         txtLog.ScrollToCaret()
     End Sub
 
-    Private Sub UpdateLoginForm()
+    Private Sub LoadLoginSettings()
         ' Reloads the saved FTP settings that TestFtpConnection uses for server, port, user name
         ' and password.
         _loginSettings = LoginInfo.LoadConfig()
@@ -233,10 +233,10 @@ Partial Public Class FtpUploadDownload
 
     Private Shared Sub killProcess(strProcessName As String)
 
-        Dim hWnd As Process() = Process.GetProcessesByName(strProcessName)
+        Dim processList As Process() = Process.GetProcessesByName(strProcessName)
         Dim Clsprocess As New Process()
 
-        For Each Clsprocess In hWnd
+        For Each Clsprocess In processList
             Clsprocess.Kill()
             ' Waits for each process to exit so the caller continues only after all matching
             ' processes have ended. The name is the process name without its extension.

@@ -287,13 +287,13 @@ Public Class SmartClientEmbeddedDB
         Return String.Format("{0}/{1}", FtpProductUpdateDirectory, FtpProgramVersionPath)
     End Function
 
-    Public Function GetFtpProgramMathcedBuildPath() As String
+    Public Function GetFtpProgramMatchedBuildPath() As String
         ' For example, "/SmartPOS/2017.1/0001". FtpProgramVersionPath and FtpProgramBuildNoPath
         ' must be set first, or the empty parts leave double slashes.
         Return String.Format("{0}/{1}/{2}", FtpProductUpdateDirectory, FtpProgramVersionPath, FtpProgramBuildNoPath)
     End Function
 
-    Public Function GetFtpPrograMatchedFileNameToDownload(sFileName As String) As String
+    Public Function GetFtpProgramMatchedFileNameToDownload(sFileName As String) As String
         ' Full remote file path: the build folder with sFileName appended.
         Return String.Format("{0}/{1}/{2}/{3}", FtpProductUpdateDirectory, FtpProgramVersionPath, FtpProgramBuildNoPath, sFileName)
     End Function

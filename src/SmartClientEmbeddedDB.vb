@@ -470,7 +470,7 @@ Public Class SmartClientEmbeddedDB
     ''' </summary>
     ''' <returns>Specific build path to download information</returns>
     ''' <remarks></remarks>
-    Public Function GetFtpProgramMathcedBuildPath() As String
+    Public Function GetFtpProgramMatchedBuildPath() As String
         ' Example: "/SmartPOS/2021-1/0010". Remote paths never include the hotfix segment.
         Return String.Format("{0}/{1}/{2}", FtpProductUpdateDirectory, FtpProgramVersionPath, FtpProgramBuildNoPath)
     End Function
@@ -481,7 +481,7 @@ Public Class SmartClientEmbeddedDB
     ''' <param name="sFileName">File name for downloading</param>
     ''' <returns>File path contain File name for downloading</returns>
     ''' <remarks></remarks>
-    Public Function GetFtpPrograMatchedFileNameToDownload(ByVal sFileName As String) As String
+    Public Function GetFtpProgramMatchedFileNameToDownload(ByVal sFileName As String) As String
         ' Example: sFileName "setup.zip" gives "/SmartPOS/2021-1/0010/setup.zip".
         Return String.Format("{0}/{1}/{2}/{3}", FtpProductUpdateDirectory, FtpProgramVersionPath, FtpProgramBuildNoPath, sFileName)
     End Function
@@ -511,15 +511,14 @@ Public Class SmartClientEmbeddedDB
     ''' <returns>Folder which located before last item name</returns>
     ''' <remarks></remarks>
     Public Function FolderFromFileName(ByVal FileFullPath As String) As String
-        ' Holds the length of the folder prefix, not a flag.
-        Dim IsFolder As Integer
+        Dim folderLength As Integer
 
         ' Only backslash counts as a separator, so a path using "/" is not split.
-        IsFolder = FileFullPath.LastIndexOfAny("\".ToCharArray)
-        IsFolder = IsFolder + 1
+        folderLength = FileFullPath.LastIndexOfAny("\".ToCharArray)
+        folderLength = folderLength + 1
         ' The trailing backslash is kept: "C:\Apps\x.exe" gives "C:\Apps\". With no backslash the
         ' index is -1+1=0, which returns an empty string.
-        Return FileFullPath.Substring(0, IsFolder)
+        Return FileFullPath.Substring(0, folderLength)
     End Function
 
     ''' <summary>

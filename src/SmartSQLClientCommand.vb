@@ -214,8 +214,8 @@ Public Class SmartSQLClientCommand
 
         Try
 
-            Dim lstr As String = [String].Format("ParameterName='{0}'", ParamName)
-            Dim searchrow As DataRow() = DtParameter.Select(lstr)
+            Dim filterselect As String = [String].Format("ParameterName='{0}'", ParamName)
+            Dim searchrow As DataRow() = DtParameter.Select(filterselect)
             If searchrow.Length > 0 Then
                 Dim s As String = ParamValue.Replace("'", "''")
                 Select Case searchrow(0)("Type").ToString()
@@ -249,10 +249,10 @@ Public Class SmartSQLClientCommand
     End Sub
 
     Public Sub SetParameter(ByVal ParamName As String, ByVal ParamValue As Date)
-        Dim lstr As String
+        Dim filterselect As String
         Try
-            lstr = [String].Format("ParameterName='{0}'", ParamName)
-            Dim searchrow As DataRow() = DtParameter.Select(lstr)
+            filterselect = [String].Format("ParameterName='{0}'", ParamName)
+            Dim searchrow As DataRow() = DtParameter.Select(filterselect)
             If searchrow.Length > 0 Then
                 Select Case searchrow(0)("Type").ToString()
                     Case "s", "S"
@@ -277,10 +277,10 @@ Public Class SmartSQLClientCommand
     End Sub
 
     Public Sub SetParameter(ByVal ParamName As String, ByVal ParamValue As Integer)
-        Dim lstr As String
+        Dim filterselect As String
         Try
-            lstr = [String].Format("ParameterName='{0}'", ParamName)
-            Dim searchrow As DataRow() = DtParameter.Select(lstr)
+            filterselect = [String].Format("ParameterName='{0}'", ParamName)
+            Dim searchrow As DataRow() = DtParameter.Select(filterselect)
             If searchrow.Length > 0 Then
                 Select Case searchrow(0)("Type").ToString()
                     Case "s", "S"
@@ -303,10 +303,10 @@ Public Class SmartSQLClientCommand
     End Sub
 
     Public Sub SetParameter(ByVal ParamName As String, ByVal ParamValue As Double)
-        Dim lstr As String
+        Dim filterselect As String
         Try
-            lstr = [String].Format("ParameterName='{0}'", ParamName)
-            Dim searchrow As DataRow() = DtParameter.Select(lstr)
+            filterselect = [String].Format("ParameterName='{0}'", ParamName)
+            Dim searchrow As DataRow() = DtParameter.Select(filterselect)
             If searchrow.Length > 0 Then
                 Select Case searchrow(0)("Type").ToString()
                     Case "s", "S"

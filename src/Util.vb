@@ -99,13 +99,13 @@ Public NotInheritable Class Util
 		EnableCloseButtonInt(form, enable)
 		' State is keyed by form Name, so forms with the same Name share one entry and only the
 		' first of them gets the Resize handler.
-		If Not _map.ContainsKey(form.Name) Then
-			SyncLock _map
-				_map.Add(form.Name, enable)
+		If Not _closeButtonEnabled.ContainsKey(form.Name) Then
+			SyncLock _closeButtonEnabled
+				_closeButtonEnabled.Add(form.Name, enable)
 				AddHandler form.Resize, AddressOf form_Resize
 			End SyncLock
 		Else
-			_map(form.Name) = enable
+			_closeButtonEnabled(form.Name) = enable
 		End If
 	End Sub
 
@@ -114,7 +114,7 @@ Public NotInheritable Class Util
 	''' </summary>
 	Private Shared Sub form_Resize(sender As Object, e As EventArgs)
 		Dim form As Form = CType(sender, Form)
-		If (Not _map(form.Name)) Then
+		If (Not _closeButtonEnabled(form.Name)) Then
 			EnableCloseButtonInt(form, False)
 		End If
 	End Sub
@@ -125,5 +125,5 @@ Public NotInheritable Class Util
     Private Declare Function GetMenuItemID Lib "User32" (hMenu As IntPtr, nPos As Integer) As IntPtr
     Private Declare Function GetMenuItemCount Lib "User32" (hWnd As IntPtr) As Integer
 
-    Private Shared ReadOnly _map As New Dictionary(Of String, Boolean)()
+    Private Shared ReadOnly _closeButtonEnabled As New Dictionary(Of String, Boolean)()
 End Class
