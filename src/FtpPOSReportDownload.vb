@@ -204,15 +204,9 @@ Partial Public Class FtpPOSReportDownload
     End Sub
 
     Private Function TestPOSDatabaseConnection() As Boolean
-        Dim result As Boolean = False
         'do connection test here
         SmartSQLClient.ReInitInstance(getConnectionString())
-        If SmartSQLClient.Instance().TestConnection() Then
-            result = True
-        Else
-            result = False
-        End If
-        Return result
+        Return SmartSQLClient.Instance().TestConnection()
     End Function
 
     Private FSmartFtpConnectionInfo As SmartFtpConnectionInfo
@@ -390,7 +384,7 @@ Partial Public Class FtpPOSReportDownload
         If Me.bsLocalReportFormat.Count > 0 Then
             Dim currentRow = DirectCast(Me.bsOnlineReportFormat.Current, DataRowView).Row
             Dim mrt As String = currentRow("LocalDownloadedFullFileNameMRT").ToString()
-            Dim destFullPath As String = Path.Combine(txtReportDeployPath.Text, Path.GetFileName(currentRow("LocalDownloadedFullFileNameMRT").ToString()))
+            Dim destFullPath As String = Path.Combine(txtReportDeployPath.Text, Path.GetFileName(mrt))
             Dim sqlFilePath As String = currentRow("LocalDownloadedFullFileNameSQL").ToString()
             Try
                 File.Copy(mrt, destFullPath, True)
@@ -484,14 +478,13 @@ Partial Public Class FtpPOSReportDownload
 
     Public Function RunUpdateScript(ByVal paramSQLFileName As String) As Boolean
 
-        Dim fileName As String = paramSQLFileName
-        If File.Exists(fileName) Then
+        If File.Exists(paramSQLFileName) Then
             Dim sqlCommandTerminator As Regex = New Regex("^GO\b", RegexOptions.Multiline Or RegexOptions.IgnoreCase)
-            Dim lSqlCommands As String() = sqlCommandTerminator.Split(File.ReadAllText(fileName))
+            Dim lSqlCommands As String() = sqlCommandTerminator.Split(File.ReadAllText(paramSQLFileName))
             Dim message As String = String.Empty
 
             For Each sqlCommand In lSqlCommands
-                If sqlCommand.ToString() <> String.Empty Then
+                If sqlCommand <> String.Empty Then
                     Try
                         message = message & SmartSQLClient.Instance.ExecuteNonQuery(sqlCommand).Text
                     Catch ex As Exception

@@ -25,21 +25,17 @@ Partial Public Class FtpUploadDownload
         FIsUpdateAvailable = False
 
         Try
-            Dim ftpfi As FtpFileInfo
-            For Each file As Atp.IO.IFileInfo In client.ListDirectory(SmartClientEmbeddedDB.Instance.FtpProductUpdateDirectory)
-                ftpfi = file
-
+            For Each ftpfi As FtpFileInfo In client.ListDirectory(SmartClientEmbeddedDB.Instance.FtpProductUpdateDirectory)
                 ' A name without "-" or with a non-numeric part throws. The Catch below shows that
                 ' as an error box and ends the scan.
                 If Convert.ToDecimal(ftpfi.Name.Split("-"c)(1)) = Convert.ToDecimal(SmartClientEmbeddedDB.Instance.ProgramToUpdateVersion) Then
                     Dim LastBuiltBuildNo As Integer = 0
-                    For Each file2 As Atp.IO.IFileInfo In client.ListDirectory(ftpfi.FullName)
-                        Dim ftpfi2 As FtpFileInfo = file2
+                    For Each ftpfi2 As FtpFileInfo In client.ListDirectory(ftpfi.FullName)
                         ' Keeps the highest build number listed, whatever the listing order. For
                         ' example, ".../App-1.5/Build 42" splits on "-" to "1.5/Build 42", then on
                         ' "/" to "Build 42", giving 42. A "-" earlier in the path shifts these indexes.
                         LastBuiltBuildNo = Math.Max(LastBuiltBuildNo, Convert.ToInt32(ftpfi2.FullName.Split("-"c)(1).Split("/"c)(1).Replace("Build ", String.Empty)))
-                    Next file2
+                    Next ftpfi2
 
                     If LastBuiltBuildNo > SmartClientEmbeddedDB.Instance.ProgramToUpdateBuildNo Then
                         FIsUpdateAvailable = True
@@ -57,8 +53,7 @@ Partial Public Class FtpUploadDownload
                             BuildNoToDisplay = LastBuiltBuildNo
                         End If
 
-                        For Each file2 As Atp.IO.IFileInfo In client.ListDirectory(ftpfi.FullName)
-                            Dim ftpfi2 As FtpFileInfo = file2
+                        For Each ftpfi2 As FtpFileInfo In client.ListDirectory(ftpfi.FullName)
                             Dim CurrentBuildNo As Integer = Convert.ToInt32(ftpfi2.FullName.Split("-"c)(1).Split("/"c)(1).Replace("Build ", String.Empty))
                             If BuildNoToDisplay = CurrentBuildNo Then
                                 Dim dr As DataRow = Nothing
@@ -81,7 +76,7 @@ Partial Public Class FtpUploadDownload
                                 dsFtpDirectory.AcceptChanges()
                                 Exit For
                             End If
-                        Next file2
+                        Next ftpfi2
                         FIsUpdateAvailable = dsFtpDirectory.Tables("dtUpdate").Rows.Count > 0
 
                     Else
@@ -92,7 +87,7 @@ Partial Public Class FtpUploadDownload
                     ' no update is offered.
                     Exit For
                 End If
-            Next file
+            Next ftpfi
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error Find Matched Program Version in FTP", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -160,11 +160,6 @@ Partial Public Class FtpUploadDownload
         RetrieveAvailableHotfix()
         RetrieveAvailableUpgrades()
 
-
-        Dim strLatestUpdateVer As String = String.Empty
-        Dim strHotFix As String = String.Empty
-        Dim strLastestUpgradeVer As String = String.Empty
-
         Dim sbMessage As New StringBuilder
 
         If FIsUpdateAvailable Then
@@ -354,12 +349,10 @@ DisconnectClient:
                 End If
             Next
 
-            Dim intLoopCount As Integer = 0
             ' The highest version, then build, is the latest, whatever the listing order.
             Dim latestRow As DataRow = dsFtpDirectory.Tables("dtUpgrade").Rows.Cast(Of DataRow)().OrderBy(Function(r) Convert.ToDecimal(r("Name"))).ThenBy(Function(r) Convert.ToInt32(r("BuildNo").ToString().Replace("Build ", String.Empty))).LastOrDefault()
 
             For Each xDr As DataRow In dsFtpDirectory.Tables("dtUpgrade").Rows
-                intLoopCount = intLoopCount + 1
 
                 If strProgramName.ToUpper.Equals("DYNAMOD") Then
                     If decFTPDownloadVerQueried > decProgramLatestVer Then
@@ -476,11 +469,9 @@ DisconnectClient:
 
             Next
 
-            Dim intLoopCount As Integer = 0
             ' The highest hotfix is the latest, whatever the listing order.
             Dim latestRow As DataRow = dsFtpDirectory.Tables("dtHotfix").Rows.Cast(Of DataRow)().OrderBy(Function(r) Convert.ToInt32(r("HotfixNo").ToString().Replace("Hotfix ", String.Empty))).LastOrDefault()
             For Each xDr As DataRow In dsFtpDirectory.Tables("dtHotfix").Rows
-                intLoopCount = intLoopCount + 1
                 If strProgramName.ToUpper.Equals("DYNAMOD") Then
                     If intNewHotFixNo > intProgramHotFixNo Then
                         Dim intUpdateHotfixNo As Integer = 0

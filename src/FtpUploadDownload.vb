@@ -166,7 +166,7 @@ Partial Public Class FtpUploadDownload
                 result = String.Format("{0} TB ({1} bytes)", Math.Round(size, 1), bytesText)
             End If
         Else
-            result = "File Size Error. Please Retry."
+            result = errorText
         End If
         Return result
     End Function
@@ -234,9 +234,8 @@ Partial Public Class FtpUploadDownload
     Private Shared Sub killProcess(strProcessName As String)
 
         Dim processList As Process() = Process.GetProcessesByName(strProcessName)
-        Dim Clsprocess As New Process()
 
-        For Each Clsprocess In processList
+        For Each Clsprocess As Process In processList
             Clsprocess.Kill()
             ' Waits for each process to exit so the caller continues only after all matching
             ' processes have ended. The name is the process name without its extension.
@@ -246,13 +245,12 @@ Partial Public Class FtpUploadDownload
     Private Shared Function isProcessOpen(strProcessName As String) As Boolean
 
         Dim processList As Process() = Process.GetProcessesByName(strProcessName)
-        Dim Clsprocess As New Process()
 
-        For Each Clsprocess In processList
-            ' The first match is enough. With no match the loop ends and the function returns the
-            ' default False.
+        For Each Clsprocess As Process In processList
+            ' The first match is enough. With no match the loop ends and the function returns False.
             Return True
         Next
+        Return False
     End Function
 
     Public Function FolderFromFileName(FileFullPath As String) As String

@@ -82,11 +82,9 @@ Public Class SmartSQLClientCommand
         StartChar = "@"c
         EndChar = "#"c
         DtParameter = New DataTable("sqlParameter")
-        Dim Dt As DataTable = DtParameter
-        Dt.Columns.Add("ParameterName", GetType(String))
-        Dt.Columns.Add("Type", GetType([Char]))
-        Dt.Columns.Add("Value", GetType(String))
-        Dt = Nothing
+        DtParameter.Columns.Add("ParameterName", GetType(String))
+        DtParameter.Columns.Add("Type", GetType([Char]))
+        DtParameter.Columns.Add("Value", GetType(String))
         SQL = sSql
     End Sub
 
@@ -109,7 +107,6 @@ Public Class SmartSQLClientCommand
 
             For startIndex = 0 To eoi - 1
 
-                Dim nextCharacter As String = SqlString.Substring(startIndex, 1)
                 If SqlString.Substring(startIndex, 1) = startChar Then
 
                     parameterStartIndex = startIndex
@@ -167,7 +164,6 @@ Public Class SmartSQLClientCommand
         Try
 
             For startIndex = 0 To eoi - 1
-                Dim nextCharacter As String = strScript.Substring(startIndex, 1)
                 If strScript.Substring(startIndex, 1) = StartChar Then
 
                     parameterStartIndex = startIndex
@@ -229,12 +225,10 @@ Public Class SmartSQLClientCommand
                             searchrow(0)("value") = num.ToString(CultureInfo.InvariantCulture)
                         End If
                     Case "d", "D"
-                        Dim dt As New Date
-                        dt = Date.Parse(s)
+                        Dim dt As Date = Date.Parse(s)
                         searchrow(0)("value") = [String].Format("'{0}'", dt.ToString("yyyy-MM-dd"))
                     Case "t", "T"
-                        Dim dt As New Date
-                        dt = Date.Parse(s)
+                        Dim dt As Date = Date.Parse(s)
                         searchrow(0)("value") = [String].Format("'{0}'", dt.ToString("yyyy-MM-dd HH:mm:ss"))
                     Case Else
                         searchrow(0)("value") = [String].Format("'{0}'", s)
@@ -360,8 +354,7 @@ Public Class SmartSQLClientCommand
 
     Public Sub ExecuteNonQueryCommand(ByRef eRsc As EldeNixErrMsgList)
         Try
-            Dim ErrMsg As New EldeNixErrMsgList
-            ErrMsg = SmartSQLClient.Instance().ExecuteNonQuery(GenerateScript(SQL))
+            Dim ErrMsg As EldeNixErrMsgList = SmartSQLClient.Instance().ExecuteNonQuery(GenerateScript(SQL))
             If ErrMsg.Count > 0 Then
                 eRsc.Add(ErrMsg.Text)
             End If

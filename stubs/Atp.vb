@@ -13,10 +13,6 @@ Namespace Atp.IO
         Binary
     End Enum
 
-    ''' <summary>The type the callers list entries as before they take them as FtpFileInfo.</summary>
-    Public Interface IFileInfo
-    End Interface
-
     ''' <summary>
     ''' Progress of one transfer. BytesTransferred counts the bytes of this transfer only; Percentage
     ''' is of the whole file, so a resumed download starts above 0.
@@ -61,8 +57,6 @@ End Namespace
 Namespace Atp.Net
 
     Public Class FtpFileInfo
-        Implements Atp.IO.IFileInfo
-
         Public ReadOnly Property Name As String
         Public ReadOnly Property FullName As String
         Public ReadOnly Property IsDirectory As Boolean
