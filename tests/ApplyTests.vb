@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Threading
 
 ''' <summary>
-''' Issue "Apply an update, a hotfix or an upgrade ...": the toolbar buttons download from the primary
+''' Applying an update, a hotfix or an upgrade: the toolbar buttons download from the primary
 ''' server started by each test over its own tree, extract, back up and copy into a program folder of
 ''' its own, named with backslashes as a Windows caller names it.
 ''' </summary>

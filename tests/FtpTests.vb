@@ -1,5 +1,5 @@
 ''' <summary>
-''' Issue "FTP: connect with fallback, and check ...": the window connects to the servers its code names,
+''' Connecting with fallback and checking the servers: the window connects to the servers its code names,
 ''' started by each test over its own tree (folders only: the check reads names), and says what they hold.
 ''' </summary>
 Public Class FtpTests

@@ -54,7 +54,7 @@ Public Class SqlStandIn
     End Sub
 End Class
 
-''' <summary>Issue "Online report formats (Ctrl+Alt+R)": the POS database, report deploy, SQL command and checks.</summary>
+''' <summary>Online report formats (Ctrl+Alt+R): the POS database, report deploy, SQL command and checks.</summary>
 Public Class ReportTests
     Implements IClassFixture(Of SqlStandIn), IDisposable
 

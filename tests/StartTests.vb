@@ -1,6 +1,6 @@
 Imports Microsoft.Win32
 
-''' <summary>Issue "Build, start and CI": the command string, the window it opens and its settings.</summary>
+''' <summary>The start: the command string, the window it opens and its settings.</summary>
 Public Class StartTests
 
     Private Const SmartPOS As String = "ProgramName=SmartPOS;ProgramVersion=2025.1;ProgramBuild=0002;ProgramHotfix=0003;" &
