@@ -213,7 +213,7 @@ Partial Public Class FtpPOSReportDownload
     Private FProductName As String
     Private FReportDeployPath As String
 
-    Private Servers As SqlDataSourceEnumerator
+    Private servers As SqlDataSourceEnumerator
     Private tableServers As DataTable
 
 
@@ -304,11 +304,11 @@ Partial Public Class FtpPOSReportDownload
             client.Connect(FSmartFtpConnectionInfo.FtpServerAddress, FSmartFtpConnectionInfo.FtpServerPort)
             client.Authenticate(FSmartFtpConnectionInfo.FtpServerUserName, FSmartFtpConnectionInfo.FtpServerPassword)
 
-            Dim LocalReportFormatPath = String.Format("/POSReportFormat/{0}/{1}/{2}/", FProductName, Me.ProductVersionOnly, paramReportName)
+            Dim ReportFormatsPath = String.Format("/POSReportFormat/{0}/{1}/{2}/", FProductName, Me.ProductVersionOnly, paramReportName)
 
             Try
                 Me.dsMaster.Tables(FTableOnlineReportFormat).Clear()
-                For Each dir As FtpFileInfo In client.ListDirectory(LocalReportFormatPath)
+                For Each dir As FtpFileInfo In client.ListDirectory(ReportFormatsPath)
                     Application.DoEvents()
                     lblStatus.Text = String.Format("Retrieving report...[{0}]", dir.Name)
                     ' Check whether the current object is a folder or a file.

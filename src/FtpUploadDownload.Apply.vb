@@ -12,7 +12,7 @@ Partial Public Class FtpUploadDownload
         lblAnalyzingNewUpdates.Text = "Extracting downloaded file..."
         Application.DoEvents()
         Thread.Sleep(3000)
-        Dim targetProcessIds As New ArrayList
+        Dim targetProcessPaths As New ArrayList
 
         Try
             Try
@@ -140,8 +140,8 @@ Partial Public Class FtpUploadDownload
                     For Each tempFileInfoItem In tempFileInfoArray
                         If IsNumeric(Path.GetFileNameWithoutExtension(tempFileInfoItem.Name)) = True Or tempFileInfoItem.Name = "SmartSocket.exe" Then
                             If isProcessOpen(Path.GetFileNameWithoutExtension(tempFileInfoItem.Name)) Then
-                                'Capture the list of targetProcessIds to be closed
-                                targetProcessIds.Add(tempFileInfoItem.FullName)
+                                'Capture the paths of the target processes to be closed, to start them again
+                                targetProcessPaths.Add(tempFileInfoItem.FullName)
                                 'Kill the target processes
                                 killProcess(Path.GetFileNameWithoutExtension(tempFileInfoItem.Name))
                             End If
@@ -236,20 +236,18 @@ Partial Public Class FtpUploadDownload
             End Try
 
             Try
-                Using proc As New Process
-                    Try
-                        If SmartClientEmbeddedDB.Instance.ProgramToUpdateName.ToUpper = "SMARTBIZSQLSOCKET" Then
-                            For Each process_id In targetProcessIds
-                                Process.Start(CStr(process_id))
-                            Next
-                            Process.Start(SmartClientEmbeddedDB.Instance.ProgramToUpdatePath)
-                        Else
-                            Process.Start(SmartClientEmbeddedDB.Instance.ProgramToUpdatePath)
-                        End If
-                    Catch ex As Exception
-                        Util.ShowError(ex)
-                    End Try
-                End Using
+                Try
+                    If SmartClientEmbeddedDB.Instance.ProgramToUpdateName.ToUpper = "SMARTBIZSQLSOCKET" Then
+                        For Each processPath In targetProcessPaths
+                            Process.Start(CStr(processPath))
+                        Next
+                        Process.Start(SmartClientEmbeddedDB.Instance.ProgramToUpdatePath)
+                    Else
+                        Process.Start(SmartClientEmbeddedDB.Instance.ProgramToUpdatePath)
+                    End If
+                Catch ex As Exception
+                    Util.ShowError(ex)
+                End Try
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Failed to reopen the target exe.", MessageBoxButtons.OK, MessageBoxIcon.Error)
                 Util.ShowError(ex)

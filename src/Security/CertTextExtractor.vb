@@ -6,13 +6,13 @@ Friend NotInheritable Class CertTextExtractor
 	Public Shared Sub Extract(ByVal name As String, ByRef commonName As String, ByRef countryCode As String, ByRef state As String, ByRef city As String, ByRef organization As String, ByRef unit As String, ByRef email As String)
 		' Every output starts empty, so a part missing from the subject comes back as an empty
 		' string.
+		commonName = String.Empty
+		countryCode = String.Empty
+		state = String.Empty
+		city = String.Empty
+		organization = String.Empty
+		unit = String.Empty
 		email = String.Empty
-		unit = email
-		organization = unit
-		city = organization
-		state = city
-		countryCode = state
-		commonName = countryCode
 		' A comma inside a quoted value, as in O="Acme, Inc.", does not end the item, and the quotes are dropped.
 		Dim items() As String = System.Text.RegularExpressions.Regex.Split(name, ",(?=(?:[^""]*""[^""]*"")*[^""]*$)")
 		For Each item As String In items
